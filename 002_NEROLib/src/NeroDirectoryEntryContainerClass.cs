@@ -1,0 +1,105 @@
+namespace NEROLib
+{
+    using System;
+    using System.Runtime.CompilerServices;
+    using System.Runtime.InteropServices;
+
+    [Guid("3F5569F3-DC88-4ACB-9DE2-62EAD8ECD0FF")]
+[ClassInterface(ClassInterfaceType.None)]
+[ComImport()]
+    public class NeroDirectoryEntryContainerClass : INeroDirectoryEntryContainer,
+        NeroDirectoryEntryContainer, INeroDirectoryEntry
+    { 
+        /// <summary>
+        /// Both halves are ref because the engine writes the size back into them; combine them as
+        /// high times 2^32 plus low to get the full value.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [DispId(5)]
+        virtual public extern void Size(
+            [In, Out] ref int plHiWordSize, [In, Out] ref int plLoWordSize);
+
+        /// <summary>
+        /// The setter takes the size as high word then low word, in the same split as Size.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [DispId(10)]
+        virtual public extern void set_Size([In] int lHiWordSize, [In] int p1);
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [SpecialName]
+        [DispId(17)]
+        virtual public extern void set_Flags([In] bool bEnable, [In] int p1);
+
+        /// <summary>
+        /// The getters below are read-only through INeroDirectoryEntry; values are only read from
+        /// the engine, not cached.
+        /// </summary>
+        extern string NEROLib.INeroDirectoryEntry.Name
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+        }
+
+        extern INeroDirectory NEROLib.INeroDirectoryEntry.SubDirectory
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.Interface)]
+            get;
+        }
+
+        /// <summary>
+        /// The indexer passes the content by ref, so the engine may replace the caller's reference,
+        /// and the read returns an entry error code.
+        /// </summary>
+        extern NERO_ENTRY_ERROR NEROLib.INeroDirectoryEntry.this[
+            [In, Out] [MarshalAs(UnmanagedType.Interface)] ref NeroFileContent pContent]
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+
+        extern string NEROLib.INeroDirectoryEntry.SourceFilePath
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+        }
+
+
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        extern void NEROLib.INeroDirectoryEntry.Size(
+            [In, Out] ref int plHiWordSize, [In, Out] ref int plLoWordSize);
+
+
+        extern int NEROLib.INeroDirectoryEntry.FilePriority
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+
+        extern int NEROLib.INeroDirectoryEntry.DirOrder
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+
+        extern int NEROLib.INeroDirectoryEntry.id
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+        extern int NEROLib.INeroDirectoryEntry.DataStartSec
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+    }
+}
