@@ -10,7 +10,7 @@ namespace NEROLib {
     [System.Runtime.InteropServices.GuidAttribute("F3FBC8E5-93A3-11D4-8217-A85459000000")]
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("NEROLib._INeroEvents\0\0")]
     [System.Runtime.InteropServices.ComImport()]
-    public class NeroClass : INero2, Nero, _INeroEvents_Event, INero {
+    public partial class NeroClass : INero2, Nero, _INeroEvents_Event, INero {
 
         /// <summary>
         /// lVal is a NERO_MEDIA_TYPE mask, so combined values such as NERO_MEDIA_DVD_ANY select

@@ -51,15 +51,12 @@ namespace NEROLib
         }
 
         /// <summary>
-        /// The indexer passes the content by ref, so the engine may replace the caller's reference,
+        /// get_Content passes the content by ref, so the engine may replace the caller's reference,
         /// and the read returns an entry error code.
         /// </summary>
-        extern NERO_ENTRY_ERROR NEROLib.INeroDirectoryEntry.this[
-            [In, Out] [MarshalAs(UnmanagedType.Interface)] ref NeroFileContent pContent]
-        {
-            [MethodImpl(MethodImplOptions.InternalCall)]
-            get;
-        }
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        extern NERO_ENTRY_ERROR NEROLib.INeroDirectoryEntry.get_Content(
+            [In, Out] [MarshalAs(UnmanagedType.Interface)] ref NeroFileContent pContent);
 
 
         extern string NEROLib.INeroDirectoryEntry.SourceFilePath
