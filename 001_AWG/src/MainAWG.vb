@@ -20,6 +20,7 @@ Module MainAWG
     End Try
     Install.ExpandRessources()
     Install.SendToMaker()
+    LanguageMod.LanguageChercher()
 
     Dim sFicNn As String
     Dim bRéessayer As Boolean

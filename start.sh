@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Builds AWG with its stand-ins and starts it under Mono (and Xvfb when there is no display).
+# An optional folder goes on to the program, which opens on it.
+set -euo pipefail
+here="$(cd "$(dirname "$0")" && pwd)"
+dotnet build "$here/AWG.sln" -nologo -v q
+dotnet build "$here/stubs/NeroEngine/NeroEngine.csproj" -nologo -v q
+out="$here/001_AWG/src/bin/Debug/net48"
+cp "$here/stubs/NeroEngine/bin/Debug/net48/Interop.NEROLib.dll" "$out/"
+# Windows' burn area, which BurnViaWindows stages the album in.
+mkdir -p "${XDG_DATA_HOME:-$HOME/.local/share}/Microsoft/CD Burning"
+export PATH="$here/stubs/bin:$PATH" MONO_IOMAP=all
+x=""; [ -n "${DISPLAY:-}" ] || x="xvfb-run -a"
+cd "$out"
+exec $x mono AWG.exe "$@"
