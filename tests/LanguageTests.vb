@@ -1,0 +1,37 @@
+Imports System.Globalization
+Imports System.Threading
+
+Public Class LanguageTests
+
+    <Fact>
+    Public Sub ChoosingEnglishReloadsMainUIInEnglishAndIsAppliedAtTheNextStart()
+        Dim oCulture As CultureInfo = Thread.CurrentThread.CurrentUICulture
+        Try
+            Dim oMain As New MainUI
+            oMain.Show()
+            Using o As New Dialogues(New Func(Of Form, DialogResult)(
+                Function(f)
+                    CType(f, Language).cmbUICulture.SelectedValue = "en"
+                    Return DialogResult.OK
+                End Function))
+                oMain.mnuLng.PerformClick()
+            End Using
+            Assert.True(oMain.ReLoad)
+            oMain.Dispose()
+            Dim oReloaded As New MainUI
+            Assert.Equal("Generate", oReloaded.cmdBuild.Text)
+            Assert.Equal("&File", oReloaded.MainMenu1.MenuItems(0).Text)
+            oReloaded.Dispose()
+
+            ' Mono keeps registry writes in memory for a while: flushing the key stands for the
+            ' program's exit before its next start.
+            Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Pelnozo\AWG\UILanguage").Flush()
+            Thread.CurrentThread.CurrentUICulture = CultureInfo.InvariantCulture
+            LanguageMod.LanguageChercher()
+            Assert.Equal("en", Thread.CurrentThread.CurrentUICulture.Name)
+        Finally
+            Thread.CurrentThread.CurrentUICulture = oCulture
+        End Try
+    End Sub
+
+End Class
