@@ -10,6 +10,8 @@ cp "$here/stubs/NeroEngine/bin/Debug/net48/Interop.NEROLib.dll" "$out/"
 # Windows' burn area, which BurnViaWindows stages the album in.
 mkdir -p "${XDG_DATA_HOME:-$HOME/.local/share}/Microsoft/CD Burning"
 export PATH="$here/stubs/bin:$PATH" MONO_IOMAP=all
+# The program expects a Western code page as Encoding.Default, as on Windows.
+if locale -a 2>/dev/null | grep -qi '^fr_FR.iso88591$'; then export LC_ALL=fr_FR.ISO-8859-1; fi
 x=""; [ -n "${DISPLAY:-}" ] || x="xvfb-run -a"
 cd "$out"
 exec $x mono AWG.exe "$@"

@@ -130,6 +130,7 @@ Friend Class GenImg
         If Not m_DI_awg.Exists Then
             'Création d'un dossier _awg caché
             m_DI_awg.Parent.CreateSubdirectory(formAWG_Basic)
+            m_DI_awg.Refresh()
             ' This replaces all attributes with Hidden alone.
             m_DI_awg.Attributes = FileAttributes.Hidden
         Else
@@ -406,14 +407,14 @@ Friend Class GenImg
                         If bCreateThumbSmall Then
                             oImgThumb = CType(DirToXml_CreateThumbHighRes(oImg, m_PropFCurr.ThumbsSmallSize), Bitmap)
                             oImgThumb.Save(
-                                m_DI_awg.FullName & "\" & Path.GetFileNameWithoutExtension(oFI.Name) & ".s.jpeg",
+                                Path.Combine(m_DI_awg.FullName, Path.GetFileNameWithoutExtension(oFI.Name) & ".s.jpeg"),
                                 Imaging.ImageFormat.Jpeg)
                             oImgThumb.Dispose()
                         End If
                         If bCreateThumbLarge Then
                             oImgThumb = CType(DirToXml_CreateThumbHighRes(oImg, m_PropFCurr.ThumbsSize), Bitmap)
                             oImgThumb.Save(
-                                m_DI_awg.FullName & "\" & Path.GetFileNameWithoutExtension(oFI.Name) & ".b.jpeg",
+                                Path.Combine(m_DI_awg.FullName, Path.GetFileNameWithoutExtension(oFI.Name) & ".b.jpeg"),
                                 Imaging.ImageFormat.Jpeg)
                             oImgThumb.Dispose()
                         End If
