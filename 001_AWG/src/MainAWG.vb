@@ -1445,7 +1445,7 @@ Module MainAWG
       End Select
 
     End With
-    Return vOS
+    Return False
 
   End Function
 

@@ -15,6 +15,7 @@ Public Class ViewerUI
 
         'Cet appel est requis par le Concepteur Windows Form.
         InitializeComponent()
+        doc = AxWebBrowser1.GetOcx()
 
     End Sub
 

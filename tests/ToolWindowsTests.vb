@@ -1,0 +1,139 @@
+Imports System.Reflection
+
+Public Class ToolWindowsTests
+
+    Private Shared Function NouveauDossier() As String
+        Dim sDir As String = Path.Combine(Path.GetTempPath(), "awg-fen-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(sDir)
+        Return sDir
+    End Function
+
+    ''' <summary>
+    ''' Clicks a toolbar button, as the user does.
+    ''' </summary>
+    Friend Shared Sub Cliquer(oBar As ToolBar, oButton As ToolBarButton)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(oBar, {New ToolBarButtonClickEventArgs(oButton)})
+    End Sub
+
+    <Fact>
+    Public Sub TheViewerRaisesPathChangeForAnotherFoldersIndexOnly()
+        Dim sA As String = NouveauDossier(), sB As String = NouveauDossier()
+        File.WriteAllText(Path.Combine(sA, "index.htm"), "<html><body>Album A</body></html>")
+        File.WriteAllText(Path.Combine(sB, "index.htm"), "<html><body>Album B</body></html>")
+        Directory.CreateDirectory(Path.Combine(sB, "_awg"))
+        File.WriteAllText(Path.Combine(sB, "_awg", "_d.htm"), "<html><body>Pages</body></html>")
+        Dim v As New ViewerUI, iChanges As Integer
+        AddHandler v.PathChange, Sub() iChanges += 1
+        v.Show()
+        v.CurrentPath = sA
+        Assert.Equal(1, iChanges)
+        Assert.Contains("Album A", v.AxWebBrowser1.DocumentText)
+        v.CurrentPath = sB
+        Assert.Equal(2, iChanges)
+        Assert.Equal(sB, v.oDICurrentPath.FullName)
+        v.AxWebBrowser1.Navigate2(Path.Combine(sB, "_awg", "_d.htm"))
+        v.CurrentPath = NouveauDossier()
+        Assert.Equal(2, iChanges)
+        Assert.Equal(sB, v.oDICurrentPath.FullName)
+        v.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ThePropertiesWindowAddsEditsAndDeletesTheFoldersFile()
+        Dim sDir As String = NouveauDossier()
+        Dim f As New PropertiesByFolderUIFrm
+        f.Show()
+        f.CurrentPath = sDir
+        Assert.EndsWith("(héritées)", f.Text)
+        Assert.False(f.PropertyGrid1.Visible)
+
+        Using New Dialogues(DialogResult.Yes)
+            Cliquer(f.ToolBar1, f.tbbAddXml)
+        End Using
+        Dim sXml As String = Path.Combine(sDir, "_awg.xml")
+        Assert.True(File.Exists(sXml))
+        Assert.Equal("Propriétés de " & Path.GetFileName(sDir) & " (personnalisées)", f.Text)
+        Assert.True(f.PropertyGrid1.Visible)
+
+        CType(f.PropertyGrid1.SelectedObject, PropertiesByFolderC).PrintTxt = "Imprimer"
+        Assert.Equal("Imprimer", New MainAWG.Cfg().Read("_PrintTxt", "", sXml))
+
+        Using New Dialogues(DialogResult.Yes)
+            Cliquer(f.ToolBar1, f.tbbDelXml)
+        End Using
+        Assert.False(File.Exists(sXml))
+        Assert.EndsWith("(héritées)", f.Text)
+
+        Dim sOther As String = NouveauDossier()
+        f.CurrentPath = sOther
+        Assert.Contains(Path.GetFileName(sOther), f.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheTextViewerShowsTextOrADotDump()
+        Dim sDir As String = NouveauDossier()
+        Dim sTxt As String = Path.Combine(sDir, "a.txt"), sBin As String = Path.Combine(sDir, "b.bin")
+        File.WriteAllText(sTxt, "Bonjour")
+        File.WriteAllBytes(sBin, {})
+        Dim v As New ViewerText
+        v._CurrentFile = sTxt
+        Assert.Equal("Bonjour", v.TextBox1.Text)
+        v._CurrentFile = sBin
+        Assert.Contains("Fichier à contenu binaire", v.TextBox1.Text)
+        v.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheExplorerRaisesPathChangeAndFileChange()
+        Dim sDir As String = NouveauDossier()
+        Directory.CreateDirectory(Path.Combine(sDir, "Sous"))
+        File.WriteAllText(Path.Combine(sDir, "Sous", "x.txt"), "x")
+        Dim s As New SkyTreeViewUI, iPath As Integer, iFile As Integer
+        AddHandler s.PathChange, Sub() iPath += 1
+        AddHandler s.FileChange, Sub() iFile += 1
+        s.Show()
+        s._CurrentPath = sDir
+        Assert.Equal(0, iPath)
+        s.FolderView1.SelectNode(Path.Combine(sDir, "Sous"), Nothing, True)
+        Assert.Equal(1, iPath)
+        Assert.Equal(Path.Combine(sDir, "Sous"), s._CurrentPath)
+        CType(s.FileView1.Controls(0), ListView).Items(0).Selected = True
+        Assert.Equal(1, iFile)
+        Assert.Equal(Path.Combine(sDir, "Sous", "x.txt"), s._CurrentFile)
+        s.Dispose()
+
+        Using o As New Dialogues()
+            Dim oMain As New MainUI
+            oMain.Show()
+            oMain.mnuFenSkyTreeViewUI.PerformClick()
+            Assert.Contains("Option disponible à partir de Windows XP uniquement.", o.Tout)
+            Assert.False(oMain.mnuFenSkyTreeViewUI.Checked)
+            oMain.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F12CyclesTheLayoutsAndThePlacementIsSavedAndRestored()
+        Dim r As Rectangle = Screen.PrimaryScreen.WorkingArea
+        Dim v As New ViewerText
+        v.Show()
+        Dim oKey As MethodInfo = GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+        oKey.Invoke(v, {New KeyEventArgs(Keys.F12)})
+        Assert.Equal(New Rectangle(r.Left, r.Top + CInt(r.Height / 2), CInt(r.Width / 2), CInt(r.Height / 2)).ToString, v.Bounds.ToString)
+        For i As Integer = 2 To 8
+            oKey.Invoke(v, {New KeyEventArgs(Keys.F12)})
+        Next
+        Assert.Equal(New Rectangle(r.Left + CInt(r.Width / 2), r.Top, CInt(r.Width / 2), r.Height).ToString, v.Bounds.ToString)
+        oKey.Invoke(v, {New KeyEventArgs(Keys.F12)})
+        Assert.Equal(r.Top + CInt(r.Height / 2), v.Top)
+        Dim oBounds As Rectangle = v.Bounds
+        v.Close()
+
+        Dim v2 As New ViewerText
+        v2.Show()
+        Assert.Equal(oBounds.ToString, v2.Bounds.ToString)
+        v2.Dispose()
+    End Sub
+
+End Class
