@@ -7,7 +7,7 @@ dotnet build AWG.sln -nologo -v q
 dotnet build stubs/NeroEngine/NeroEngine.csproj -nologo -v q
 out=tests/bin/Debug/net48
 cp stubs/NeroEngine/bin/Debug/net48/Interop.NEROLib.dll "$out/"
-export MONO_IOMAP=all
+export PATH="$PWD/stubs/bin:$PATH" MONO_IOMAP=all
 # The program expects a Western code page as Encoding.Default, as on Windows.
 if locale -a 2>/dev/null | grep -qi '^fr_FR.iso88591$'; then export LC_ALL=fr_FR.ISO-8859-1; fi
 x=""; [ -n "${DISPLAY:-}" ] || x="xvfb-run -a"
