@@ -20,7 +20,6 @@ Module MainAWG
     End Try
     Install.ExpandRessources()
     Install.SendToMaker()
-    LanguageMod.LanguageChercher()
 
     Dim sFicNn As String
     Dim bRéessayer As Boolean
@@ -47,6 +46,7 @@ Module MainAWG
 
     Else
       bRéessayer = True
+      LanguageMod.LanguageChercher()
 
       ' The whole reload loop is inside this Try, so one unhandled exception ends the program
       ' after the report prompt.

@@ -312,7 +312,9 @@ Public Class MainUI
             If Not .IsRegistered Then
                 If .IsExpired Then
                     .Register()
-                    Me.Close()
+                    ' Closed once Load has returned: Mono cannot close a form from inside its Load.
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+                    Exit Sub
                 End If
             End If
         End With
