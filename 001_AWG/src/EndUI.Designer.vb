@@ -131,7 +131,7 @@ Partial Class EndUI
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "EndUI"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Album généré"
         Me.ResumeLayout(False)
 
