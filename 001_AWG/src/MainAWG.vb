@@ -1406,7 +1406,6 @@ Module MainAWG
   Public Function OS_VersionIsXPAndMore() As Boolean
 
     Dim vVersion As OperatingSystem = System.Environment.OSVersion
-    Dim vOS As String
     With vVersion
       Select Case .Platform
         Case PlatformID.Win32Windows
