@@ -1,6 +1,3 @@
-Imports System.Drawing
-Imports System.Xml
-
 Public Class GenerationTests
 
     ''' <summary>

@@ -1,11 +1,11 @@
-Imports System.Globalization
-Imports System.Threading
-
 Public Class LanguageTests
 
     <Fact>
     Public Sub ChoosingEnglishReloadsMainUIInEnglishAndIsAppliedAtTheNextStart()
-        Dim oCulture As CultureInfo = Thread.CurrentThread.CurrentUICulture
+        Dim oCulture As CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
+        ' The user's own choice is put back afterwards.
+        Const sCle As String = "HKEY_CURRENT_USER\Software\Pelnozo\AWG\UILanguage"
+        Dim sAvant As Object = Registry.GetValue(sCle, "UILanguage", Nothing)
         Try
             Dim oMain As New MainUI
             oMain.Show()
@@ -26,11 +26,12 @@ Public Class LanguageTests
             ' Mono keeps registry writes in memory for a while: flushing the key stands for the
             ' program's exit before its next start.
             Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Pelnozo\AWG\UILanguage").Flush()
-            Thread.CurrentThread.CurrentUICulture = CultureInfo.InvariantCulture
+            Threading.Thread.CurrentThread.CurrentUICulture = CultureInfo.InvariantCulture
             LanguageMod.LanguageChercher()
-            Assert.Equal("en", Thread.CurrentThread.CurrentUICulture.Name)
+            Assert.Equal("en", Threading.Thread.CurrentThread.CurrentUICulture.Name)
         Finally
-            Thread.CurrentThread.CurrentUICulture = oCulture
+            Threading.Thread.CurrentThread.CurrentUICulture = oCulture
+            If sAvant IsNot Nothing Then Registry.SetValue(sCle, "UILanguage", sAvant)
         End Try
     End Sub
 

@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Public Class MainJobsTests
 
     Private Shared ReadOnly sCfg As String = Path.Combine(Application.StartupPath, "awg-config.xml")
@@ -90,9 +88,13 @@ Public Class MainJobsTests
     <Fact>
     Public Sub TheTrialIsShownRegistrationIsRefusedAndAnExpiredTrialCloses()
         Const sCle As String = "HKEY_CURRENT_USER\Software\Pelnozo\AWG\Essai"
+        ' The first run's date, which the program keeps, is put back afterwards: the test must not
+        ' lengthen the trial.
+        Dim sPremier As Object = Nothing
         Try
             Dim oMain As New MainUI
             oMain.Show()
+            sPremier = Registry.GetValue(sCle, "PremierLancement", Nothing)
             Using o As New Dialogues(DialogResult.OK, DialogResult.OK)
                 oMain.mnuAbout.PerformClick()
                 oMain.mnuRegLic.PerformClick()
@@ -110,7 +112,7 @@ Public Class MainJobsTests
                 Assert.True(oMain.IsDisposed)
             End Using
         Finally
-            Registry.SetValue(sCle, "PremierLancement", Date.Today.ToString("yyyy-MM-dd"))
+            If sPremier IsNot Nothing Then Registry.SetValue(sCle, "PremierLancement", sPremier)
         End Try
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class ToolWindowsTests
 
     Private Shared Function NouveauDossier() As String

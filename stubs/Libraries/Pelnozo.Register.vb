@@ -1,7 +1,6 @@
 ' Stand-in for the vendor's licence library (Pelnozo.Register). It stands for a licence server
 ' that always refuses: no copy is ever registered, and the 30-day trial counts from the first run
 ' on this machine, a date kept in the current user's registry.
-Imports Microsoft.Win32
 
 Namespace Pelnozo
 
@@ -13,9 +12,12 @@ Namespace Pelnozo
         Public Sub New(ByVal sExecutablePath As String)
             Dim oCle As RegistryKey = Registry.CurrentUser.CreateSubKey(sCle)
             Dim sDate As String = CStr(oCle.GetValue("PremierLancement", ""))
-            If Not Date.TryParseExact(sDate, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, m_PremierLancement) Then
+            If sDate = "" Then
                 m_PremierLancement = Date.Today
                 oCle.SetValue("PremierLancement", m_PremierLancement.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture))
+            ElseIf Not Date.TryParseExact(sDate, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, m_PremierLancement) OrElse m_PremierLancement > Date.Today Then
+                ' A date that can't be read, or one still to come, ends the trial.
+                m_PremierLancement = Date.MinValue
             End If
             oCle.Close()
         End Sub

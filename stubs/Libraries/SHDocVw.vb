@@ -1,7 +1,5 @@
 ' Stand-in for Internet Explorer's browser control (the AxSHDocVw wrapper and the SHDocVw events
 ' it hands on). It renders nothing: a navigated page is shown as its plain text.
-Imports System.ComponentModel
-Imports System.Text.RegularExpressions
 
 Namespace SHDocVw
 

@@ -1,6 +1,5 @@
 ' Stand-in for the Windows Script Host's WScript.Shell object, which AWG creates with
 ' CreateObject to make shortcuts. A shortcut here is a small text file naming its target and icon.
-Imports System.Runtime.InteropServices
 
 Namespace WScript
 
