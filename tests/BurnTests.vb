@@ -60,25 +60,32 @@ Public Class BurnTests
     <Fact>
     Public Sub BurnViaWindowsStagesTheAlbumInTheBurnArea()
         Dim sDir As String = GenerationTests.CreerAlbum()
-        Dim sArea As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Microsoft", "CD Burning")
-        If Directory.Exists(sArea) Then Directory.Delete(sArea, True)
-        Directory.CreateDirectory(sArea)
-        Dim f As New BurnViaWindows
-        f.txtGrv.Text = ""
-        f.Graver(sDir)
-        Assert.Empty(Directory.GetFileSystemEntries(sArea))
-
-        f.txtGrv.Text = NouveauDisque()
-        f.chkAutoRun.Checked = True
-        Using New Dialogues()
+        ' The user's own burn area is left alone: under Mono the local application data follows
+        ' XDG_DATA_HOME, pointed at a new folder for this test.
+        Dim sDonnees As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "awg-data-" & Guid.NewGuid.ToString("N")))
+        Try
+            Dim sArea As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Microsoft", "CD Burning")
+            Directory.CreateDirectory(sArea)
+            Dim f As New BurnViaWindows
+            f.txtGrv.Text = ""
             f.Graver(sDir)
-        End Using
-        Assert.True(File.Exists(Path.Combine(sArea, "Vacances", "Plage", "mer.jpg")))
-        For Each sFile As String In {"autorun.inf", "autorun.bat", "index.htm"}
-            Assert.True(File.Exists(Path.Combine(sArea, sFile)), sFile)
-        Next
-        Assert.Contains("Vacances\index.htm", File.ReadAllText(Path.Combine(sArea, "index.htm")))
-        f.Dispose()
+            Assert.Empty(Directory.GetFileSystemEntries(sArea))
+
+            f.txtGrv.Text = NouveauDisque()
+            f.chkAutoRun.Checked = True
+            Using New Dialogues()
+                f.Graver(sDir)
+            End Using
+            Assert.True(File.Exists(Path.Combine(sArea, "Vacances", "Plage", "mer.jpg")))
+            For Each sFile As String In {"autorun.inf", "autorun.bat", "index.htm"}
+                Assert.True(File.Exists(Path.Combine(sArea, sFile)), sFile)
+            Next
+            Assert.Contains("Vacances\index.htm", File.ReadAllText(Path.Combine(sArea, "index.htm")))
+            f.Dispose()
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", sDonnees)
+        End Try
     End Sub
 
     <Fact>

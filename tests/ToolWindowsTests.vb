@@ -25,7 +25,7 @@ Public Class ToolWindowsTests
         v.Show()
         v.CurrentPath = sA
         Assert.Equal(1, iChanges)
-        Assert.Contains("Album A", v.AxWebBrowser1.DocumentText)
+        Assert.Contains("Album A", CType(v.AxWebBrowser1.Controls(0), TextBox).Text)
         v.CurrentPath = sB
         Assert.Equal(2, iChanges)
         Assert.Equal(sB, v.oDICurrentPath.FullName)

@@ -45,15 +45,6 @@ Namespace AxSHDocVw
             Controls.Add(m_Page)
         End Sub
 
-        ''' <summary>
-        ''' The page's text, as the control shows it.
-        ''' </summary>
-        Public ReadOnly Property DocumentText As String
-            Get
-                Return m_Page.Text
-            End Get
-        End Property
-
         Public Function GetOcx() As Object
             Return Me
         End Function
