@@ -37,6 +37,37 @@ Public Class ToolWindowsTests
     End Sub
 
     <Fact>
+    Public Sub AToolWindowIsDisposedOnceWhenHiddenOrWhenQuittingAndItsPlacementIsSaved()
+        Dim sCfg As String = Path.Combine(Application.StartupPath, "awg-config.xml"), oCfg As New MainAWG.Cfg
+        Dim oMain As New MainUI, iDisposed As Integer
+        oMain.Show()
+        Try
+            Cliquer(oMain.ToolBar1, oMain.tbbViewerUI)
+            Dim v As ViewerUI = CType(Array.Find(oMain.OwnedForms, Function(f) TypeOf f Is ViewerUI), ViewerUI)
+            AddHandler v.Disposed, Sub() iDisposed += 1
+            Cliquer(oMain.ToolBar1, oMain.tbbViewerUI)
+            Assert.Equal(1, iDisposed)
+            Assert.False(oMain.tbbViewerUI.Pushed)
+
+            oMain.mnuFenResult.PerformClick()
+            v = CType(Array.Find(oMain.OwnedForms, Function(f) TypeOf f Is ViewerUI), ViewerUI)
+            AddHandler v.Disposed, Sub() iDisposed += 1
+            v.Bounds = New Rectangle(40, 60, 320, 240)
+            oMain.mnuQuit.PerformClick()
+            Assert.True(oMain.IsDisposed)
+            Assert.Equal("1", oCfg.Read("ShowOnAxBrowser", "", sCfg))
+            ' Under Mono the tool windows outlive their owner until Main ends with Application.Exit,
+            ' which closes them.
+            v.Close()
+            Assert.Equal(2, iDisposed)
+            Assert.Equal("60", oCfg.Read("ViewerUITop", "", sCfg))
+            Assert.Equal("320", oCfg.Read("ViewerUIWidth", "", sCfg))
+        Finally
+            oCfg.Write("ShowOnAxBrowser", "0", sCfg)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ThePropertiesWindowAddsEditsAndDeletesTheFoldersFile()
         Dim sDir As String = NouveauDossier()
         Dim f As New PropertiesByFolderUIFrm

@@ -53,9 +53,10 @@ Public Class MainUI
 
     ''' <summary>
     ''' Closing the viewer disposes it. Resetting the property clears the menu check and the toolbar
-    ''' button.
+    ''' button; the field is dropped first, so that the property does not dispose the viewer again.
     ''' </summary>
     Private Sub m_Viewer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_Viewer.Disposed
+        m_Viewer = Nothing
         ShowOnAxBrowser = False
     End Sub
     Private Sub m_Viewer_PathChange() Handles m_Viewer.PathChange
@@ -100,6 +101,7 @@ Public Class MainUI
 #Region "PropertiesByFolderDlg and CheckCheckedChanged"
     Private WithEvents m_SkyTreeViewUI As SkyTreeViewUI
     Private Sub m_SkyTreeViewUI_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_SkyTreeViewUI.Disposed
+        m_SkyTreeViewUI = Nothing
         ShowSkyTreeViewUI = False
     End Sub
     Private Sub m_SkyTreeViewUI_PathChange() Handles m_SkyTreeViewUI.PathChange
@@ -149,6 +151,7 @@ Public Class MainUI
 
     Private WithEvents m_SkyTreeViewUI2 As SkyTreeViewUI
     Private Sub m_SkyTreeViewUI2_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_SkyTreeViewUI2.Disposed
+        m_SkyTreeViewUI2 = Nothing
         ShowSkyTreeViewUI2 = False
     End Sub
     Private m_ShowSkyTreeViewUI2 As Boolean = False
@@ -227,6 +230,7 @@ Public Class MainUI
         End Set
     End Property
     Private Sub m_FolderPropertyUI_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_FolderPropertyUI.Disposed
+        m_FolderPropertyUI = Nothing
         ShowFolderProperty = False
     End Sub
     Private Sub mnuFenProp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFenProp.Click
@@ -262,6 +266,7 @@ Public Class MainUI
         End Set
     End Property
     Private Sub m_ViewerText_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_ViewerText.Disposed
+        m_ViewerText = Nothing
         ShowViewerText = False
     End Sub
     Private Sub mnuFenViewerText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFenViewerText.Click
