@@ -37,6 +37,18 @@ Public Class ToolWindowsTests
     End Sub
 
     <Fact>
+    Public Sub TheViewersBlankPageLeavesAFolderWithNoAlbumInThePathBox()
+        Dim sDir As String = NouveauDossier()
+        Dim oMain As New MainUI
+        oMain.ComboBox1.Text = sDir
+        oMain.Show()
+        Cliquer(oMain.ToolBar1, oMain.tbbViewerUI)
+        Assert.Equal(sDir, oMain.ComboBox1.Text)
+        Cliquer(oMain.ToolBar1, oMain.tbbViewerUI)
+        oMain.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub AToolWindowIsDisposedOnceWhenHiddenOrWhenQuittingAndItsPlacementIsSaved()
         Dim sCfg As String = Path.Combine(Application.StartupPath, "awg-config.xml"), oCfg As New MainAWG.Cfg
         Dim oMain As New MainUI, iDisposed As Integer

@@ -123,12 +123,13 @@ Public Class ViewerUI
         ' raising PathChange.
         Try
             Dim oFileINfoIndexhtm As New FileInfo(URL)
+            ' The blank page never counts as a folder change, the first page included.
+            If oFileINfoIndexhtm.Name = "_blank.htm" Then Exit Sub
             If Not oDICurrentPath Is Nothing Then
-                ' Only when a folder is already known: the same folder, an "_awg" folder or the
-                ' blank page never counts as a folder change.
+                ' Only when a folder is already known: the same folder or an "_awg" folder never
+                ' counts as a folder change.
                 If oDICurrentPath.FullName = oFileINfoIndexhtm.Directory.FullName Then Exit Sub
                 If Path.GetFileNameWithoutExtension(oFileINfoIndexhtm.Directory.Name) = "_awg" Then Exit Sub
-                If oFileINfoIndexhtm.Name = "_blank.htm" Then Exit Sub
             End If
             ' The folder is recorded before the "_awg" test, so a first page inside "_awg" sets
             ' oDICurrentPath but raises no PathChange.
