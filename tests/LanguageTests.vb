@@ -21,6 +21,12 @@ Public Class LanguageTests
             Dim oReloaded As New MainUI
             Assert.Equal("Generate", oReloaded.cmdBuild.Text)
             Assert.Equal("&File", oReloaded.MainMenu1.MenuItems(0).Text)
+            ' Shown with the placement that the first window saved, Browse and Generate stand at
+            ' the right edge, beside the path box.
+            oReloaded.Show()
+            Assert.True(oReloaded.btnParcourir.Left > oReloaded.ComboBox1.Right)
+            Assert.True(oReloaded.cmdBuild.Left > oReloaded.btnParcourir.Right)
+            Assert.InRange(oReloaded.cmdBuild.Right, oReloaded.ClientSize.Width - 10, oReloaded.ClientSize.Width)
             oReloaded.Dispose()
 
             ' Mono keeps registry writes in memory for a while: flushing the key stands for the
@@ -31,7 +37,7 @@ Public Class LanguageTests
             Assert.Equal("en", Threading.Thread.CurrentThread.CurrentUICulture.Name)
         Finally
             Threading.Thread.CurrentThread.CurrentUICulture = oCulture
-            If sAvant IsNot Nothing Then Registry.SetValue(sCle, "UILanguage", sAvant)
+            If sAvant IsNot Nothing Then Registry.SetValue(sCle, "UILanguage", sAvant) Else Registry.CurrentUser.OpenSubKey("Software\Pelnozo\AWG\UILanguage", True).DeleteValue("UILanguage")
         End Try
     End Sub
 

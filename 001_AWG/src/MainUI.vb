@@ -311,6 +311,8 @@ Public Class MainUI
     Private Sub MainUI_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         PositionsDeFenetreRestaurer(Me, "")
+        ' Mono scales the controls to its font just before Load, after the form's own Resize.
+        MainUI_ResizeA()
 
         'Enregistrement ou 30 jours
         With oL
