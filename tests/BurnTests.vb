@@ -43,7 +43,7 @@ Public Class BurnTests
     End Sub
 
     <Fact>
-    Public Sub BurnViaNeroWithoutARecorderSelectedWarns()
+    Public Sub BurnViaNeroWarnsWithoutARecorderAndGivesTheWindowBackWhenTheAlbumIsGone()
         Dim sDisc As String = NouveauDisque()
         Call New MainAWG.Cfg().Write("GrvNeroDev", "-1", sCfg)
         Dim f As New BurnViaNero
@@ -53,6 +53,17 @@ Public Class BurnTests
             f.btnBurn.PerformClick()
             Assert.Contains("Veuillez d'abord sélectionner un graveur dans la liste.", o.Tout)
         End Using
+        Assert.Empty(Directory.GetFileSystemEntries(sDisc))
+
+        ' The album folder removed after the window opened: the error is shown and the window can
+        ' be used and closed again.
+        f.cbAvailableDevices.SelectedIndex = 0
+        f._DISrc.Delete(True)
+        Using o As New Dialogues(DialogResult.OK)
+            f.btnBurn.PerformClick()
+            Assert.Single(o.Textes)
+        End Using
+        Assert.True(f.btnBurn.Enabled AndAlso Not f.btnAbort.Enabled)
         Assert.Empty(Directory.GetFileSystemEntries(sDisc))
         f.Dispose()
     End Sub
@@ -72,7 +83,10 @@ Public Class BurnTests
             f.Graver(sDir)
             Assert.Empty(Directory.GetFileSystemEntries(sArea))
 
+            ' The recorder chosen in the folder dialog is a full path, whose folders already on the
+            ' disc are listed on the index page.
             f.txtGrv.Text = NouveauDisque()
+            Directory.CreateDirectory(Path.Combine(f.txtGrv.Text, "Ancien"))
             f.chkAutoRun.Checked = True
             Using New Dialogues()
                 f.Graver(sDir)
@@ -82,10 +96,20 @@ Public Class BurnTests
                 Assert.True(File.Exists(Path.Combine(sArea, sFile)), sFile)
             Next
             Assert.Contains("Vacances\index.htm", File.ReadAllText(Path.Combine(sArea, "index.htm")))
+            Assert.Contains("Ancien\index.htm", File.ReadAllText(Path.Combine(sArea, "index.htm")))
             f.Dispose()
         Finally
             Environment.SetEnvironmentVariable("XDG_DATA_HOME", sDonnees)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheEntryContainerRedeclaresTheEntrysMembersFirstForItsComSlots()
+        Dim aNoms As New List(Of String)
+        For Each m As MethodInfo In GetType(NEROLib.INeroDirectoryEntryContainer).GetMethods()
+            aNoms.Add(m.Name)
+        Next
+        Assert.Equal({"get_Name", "get_SubDirectory", "get_Content", "get_SourceFilePath", "Size", "get_FilePriority", "get_DirOrder", "get_id", "get_DataStartSec", "set_Size", "set_Flags"}, aNoms)
     End Sub
 
     <Fact>

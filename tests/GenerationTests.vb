@@ -76,6 +76,41 @@ Public Class GenerationTests
     End Sub
 
     <Fact>
+    Public Sub AFoldersPropertiesLoadWithoutLossAndKeepEachNewBackground()
+        Dim sDir As String = CreerAlbum()
+        Dim sXml As String = Path.Combine(sDir, "_awg.xml")
+        File.Copy(Path.Combine(Application.StartupPath, "_default.xml"), sXml, True)
+        Call New MainAWG.Cfg().Write("_FooterTxt", "Pied", sXml)
+        Dim oProps As New PropertiesByFolderC(True)
+        oProps.LoadFrom(sXml)
+        Assert.True(File.Exists(sXml))
+        Assert.Equal("Pied", oProps.FooterTxt)
+
+        oProps = New PropertiesByFolderC(sDir, False, False)
+        oProps.BACKGROUND = Path.Combine(sDir, "grande.jpg")
+        oProps.BACKGROUND = Path.Combine(sDir, "petite.png")
+        Dim oTrg As DirectoryInfo = Directory.CreateDirectory(Path.Combine(sDir, "_awg"))
+        oProps.AwgImgBgSaveTo(oTrg)
+        Assert.True(File.Exists(Path.Combine(oTrg.FullName, "_awg.bg.png")))
+    End Sub
+
+    <Fact>
+    Public Sub APasswordAlsoNamesTheFolderWhereTheSystemsTextEncodingIsUtf8()
+        ' The test above in a process whose default text encoding is UTF-8, which keeps no byte
+        ' above 127 on its own.
+        Dim oInfo As New ProcessStartInfo("mono", "xunit.console.exe AWG.Tests.dll -method AWG.Tests.GenerationTests.APasswordNamesTheFolderAndRemovesThePlainOne")
+        oInfo.WorkingDirectory = Application.StartupPath
+        oInfo.UseShellExecute = False
+        oInfo.RedirectStandardOutput = True
+        oInfo.EnvironmentVariables("LC_ALL") = "C.UTF-8"
+        Using p As Process = Process.Start(oInfo)
+            Dim sSortie As String = p.StandardOutput.ReadToEnd()
+            Assert.True(p.WaitForExit(120000))
+            Assert.True(p.ExitCode = 0, sSortie)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CleaningRemovesWhatGenerationMadeAndKeepsOrDeletesTheProperties()
         Dim sDir As String = CreerAlbum()
         File.Copy(Path.Combine(Application.StartupPath, "_default.xml"), Path.Combine(sDir, "_awg.xml"), True)

@@ -35,6 +35,14 @@ Public Class LanguageTests
             Threading.Thread.CurrentThread.CurrentUICulture = CultureInfo.InvariantCulture
             LanguageMod.LanguageChercher()
             Assert.Equal("en", Threading.Thread.CurrentThread.CurrentUICulture.Name)
+
+            ' With no choice saved, the dialog leaves the interface's culture as it is and offers
+            ' the system's language.
+            LanguageMod.LanguagePreferredUICulture = Nothing
+            Using f As New Language
+                Assert.Equal("en", Threading.Thread.CurrentThread.CurrentUICulture.Name)
+                Assert.Equal(CultureInfo.InstalledUICulture.TwoLetterISOLanguageName, f.cmbUICulture.SelectedValue)
+            End Using
         Finally
             Threading.Thread.CurrentThread.CurrentUICulture = oCulture
             If sAvant IsNot Nothing Then Registry.SetValue(sCle, "UILanguage", sAvant) Else Registry.CurrentUser.OpenSubKey("Software\Pelnozo\AWG\UILanguage", True).DeleteValue("UILanguage")

@@ -61,6 +61,13 @@ Public Class MainJobsTests
             f.cmdTry.PerformClick()
             Assert.Contains("/s ""/tmp/Mon album""", o.Tout)
         End Using
+        ' A template naming an argument that does not exist is an error, and nothing is started.
+        f.txtWPWArg.Text = "/s {1}"
+        Using o As New Dialogues(DialogResult.OK, DialogResult.OK)
+            f.cmdTry.PerformClick()
+            Assert.Single(o.Textes)
+            Assert.DoesNotContain("Continuer ?", o.Tout)
+        End Using
         f.Dispose()
     End Sub
 
@@ -145,6 +152,26 @@ Public Class MainJobsTests
         End While
         Assert.Equal("Dossier source introuvable", oMain.sMemFlash)
         oMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CleaningAFolderThatIsGoneLeavesTheLastGeneratedAlbumAlone()
+        Dim sDir As String = GenerationTests.CreerAlbum()
+        Dim oMain As New MainUI
+        oMain.Show()
+        oMain.ComboBox1.Text = sDir
+        Using New Dialogues(DialogResult.Cancel)
+            oMain.cmdBuild.PerformClick()
+        End Using
+        Assert.True(File.Exists(Path.Combine(sDir, "index.htm")))
+
+        oMain.ComboBox1.Text = Path.Combine(Path.GetTempPath(), "awg-absent-" & Guid.NewGuid.ToString("N"))
+        Using o As New Dialogues(DialogResult.OK, DialogResult.Yes, DialogResult.OK)
+            oMain.mnuClear.PerformClick()
+            Assert.Single(o.Textes)
+        End Using
+        Assert.True(File.Exists(Path.Combine(sDir, "index.htm")))
+        oMain.Dispose()
     End Sub
 
     <Fact>

@@ -108,6 +108,15 @@ Public Class ToolWindowsTests
         Dim sOther As String = NouveauDossier()
         f.CurrentPath = sOther
         Assert.Contains(Path.GetFileName(sOther), f.Text)
+
+        ' A folder whose file can't be read shows the error and its own name, not the last one's.
+        Dim sBad As String = NouveauDossier()
+        File.WriteAllText(Path.Combine(sBad, "_awg.xml"), "<CFG><_WelcomePage Value=""peut-être""/></CFG>")
+        Using o As New Dialogues(DialogResult.OK)
+            f.CurrentPath = sBad
+            Assert.Single(o.Textes)
+        End Using
+        Assert.Equal("Propriétés de " & Path.GetFileName(sBad) & " (personnalisées)", f.Text)
         f.Dispose()
     End Sub
 
@@ -157,10 +166,17 @@ Public Class ToolWindowsTests
     <Fact>
     Public Sub F12CyclesTheLayoutsAndThePlacementIsSavedAndRestored()
         Dim r As Rectangle = Screen.PrimaryScreen.WorkingArea
+        Dim sCfg As String = Path.Combine(Application.StartupPath, "awg-config.xml"), oCfg As New MainAWG.Cfg
+        ' A screen index saved before a screen was unplugged starts again on the primary screen.
+        oCfg.Write("ViewerTextm_NextScreen", "3", sCfg)
+        oCfg.Write("ViewerTextm_NextPosition", "0", sCfg)
         Dim v As New ViewerText
         v.Show()
+        ' F12 pressed in the text box, which has the focus.
+        Dim m As Message = Message.Create(v.TextBox1.Handle, &H100, New IntPtr(Keys.F12), IntPtr.Zero)
+        Dim aArgs() As Object = {m}
+        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v.TextBox1, aArgs)
         Dim oKey As MethodInfo = GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
-        oKey.Invoke(v, {New KeyEventArgs(Keys.F12)})
         Assert.Equal(New Rectangle(r.Left, r.Top + CInt(r.Height / 2), CInt(r.Width / 2), CInt(r.Height / 2)).ToString, v.Bounds.ToString)
         For i As Integer = 2 To 8
             oKey.Invoke(v, {New KeyEventArgs(Keys.F12)})
@@ -175,6 +191,14 @@ Public Class ToolWindowsTests
         v2.Show()
         Assert.Equal(oBounds.ToString, v2.Bounds.ToString)
         v2.Dispose()
+
+        oCfg.Write("ToolsBoxTemplateUIm_NextScreen", "3", sCfg)
+        oCfg.Write("ToolsBoxTemplateUIm_NextPosition", "0", sCfg)
+        Dim t As New ToolsBoxTemplateUI
+        t.Show()
+        t.NextPos()
+        Assert.Equal(New Rectangle(r.Left, r.Top + CInt(r.Height / 2), CInt(r.Width / 2), CInt(r.Height / 2)).ToString, t.Bounds.ToString)
+        t.Dispose()
     End Sub
 
 End Class

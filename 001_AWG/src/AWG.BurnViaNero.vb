@@ -81,6 +81,7 @@ Public Class BurnViaNero
 		Catch nonero As Exception
 			MessageBox.Show("Un problème de liaison avec Nero est survenue. Patientez simplement quelques secondes et retentez cette opération... " & vbCrLf & vbCrLf & "Infos supplémentaires : " & vbCrLf & nonero.Message, "AWG", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			Me.Close()
+			Return
 		End Try
 
 		Try
@@ -356,7 +357,7 @@ Public Class BurnViaNero
 
 	''' <summary>
 	''' Builds the ISO tree: autorun files first, then the album folder. It then starts the burn.
-	''' Controls are restored by OnDoneBurn, or by the catch if the call throws.
+	''' Controls are restored by OnDoneBurn, or by the catch if building the tree or the call throws.
 	''' </summary>
 	Private Sub btnBurn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBurn.Click
 		'Lancement effectif du gravage
@@ -389,14 +390,14 @@ Public Class BurnViaNero
 
 		End With
 
-		' Si autorun lancer la procédure ad hoc :
-		If chkAutoRun.Checked = True Then
-			Graver_PrepAutoRun(_DISrc, rNAT)
-		End If
-
-		AddFolders(_DISrc, rNAT)
-
 		Try
+			' Si autorun lancer la procédure ad hoc :
+			If chkAutoRun.Checked = True Then
+				Graver_PrepAutoRun(_DISrc, rNAT)
+			End If
+
+			AddFolders(_DISrc, rNAT)
+
 			' Gravage effectif :
 			m_NeroDrive.BurnIsoAudioCD("AWG - Pelnozo.example", "AWG - " & _DISrc.Name, _
 			                           False, IsoTrack, Nothing, Nothing, _

@@ -44,6 +44,9 @@ Public Class BurnViaWindows
         Dim sGrveur As String = txtGrv.Text
         ' With no drive chosen the button does nothing.
         If sGrveur = "" Then Exit Sub
+        ' The detected default is a bare drive letter, which stands for its root; a folder chosen
+        ' in the dialog is already a full path.
+        If sGrveur.Length = 1 Then sGrveur &= ":\"
         ' Lets pending window messages run before the copy blocks the interface.
         Application.DoEvents()
 
@@ -79,7 +82,7 @@ Public Class BurnViaWindows
         End Try
 
         ' Ajout auto run si coché
-        If chkAutoRun.Checked Then Graver_PrepAutoRun(oDossBurning, oAlbumAGraver, sGrveur & ":\")
+        If chkAutoRun.Checked Then Graver_PrepAutoRun(oDossBurning, oAlbumAGraver, sGrveur)
 
         ' Lancement do burning
         Try

@@ -52,6 +52,7 @@ Public Class CfgUI
                 txtBg.SelectionLength = txtBg.Text.Length
             End If
         End If
+        FolderDialog3.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
@@ -112,11 +113,16 @@ Public Class CfgUI
         Dim Argument As String
 
         ' The text is a String.Format template where {0} becomes the quoted album path, e.g. "/s
-        ' {0}" gives /s "C:\Album". A lone brace or an index above 0 makes String.Format throw
-        ' FormatException.
+        ' {0}" gives /s "C:\Album". A lone brace or an index above 0 is shown as an error and
+        ' launches nothing.
         If txtWPWArg.Text <> "" Then
             ' On remplace {0} par le nom du fichier
-            Argument = String.Format(txtWPWArg.Text, """" + _CheminEncours + """")
+            Try
+                Argument = String.Format(txtWPWArg.Text, """" + _CheminEncours + """")
+            Catch ex As FormatException
+                MessageBox.Show(ex.Message, "AWG", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End Try
         Else
             Argument = """" + _CheminEncours + """"
         End If

@@ -163,7 +163,8 @@ Friend Class GenImg
         ' The titles are taken only from the root folder of the run.
         If m_DIOrig.FullName = m_DICurr.FullName Then
             oStatCumulée.sTitre = m_DIOrig.Name
-            oStatCumulée.sTitreParent = m_DIOrig.Parent.Name
+            ' A drive's root has no parent folder.
+            If m_DIOrig.Parent IsNot Nothing Then oStatCumulée.sTitreParent = m_DIOrig.Parent.Name
         End If
         'Quand Thumbs.db existe, pas de raison de le sauver avec le dossier
         If File.Exists(m_DICurr.FullName & "\Thumbs.db") Then
@@ -420,6 +421,7 @@ Friend Class GenImg
                         End If
                         oImg.Dispose()
                     Catch ex As Exception
+                        If oImg IsNot Nothing Then oImg.Dispose()
                     End Try
                 End If
                 .WriteEndElement()
@@ -648,6 +650,8 @@ Friend Class GenImg
                 New SolidBrush(Color.White),
                 5, 5)
         End If
+        grPhoto.Dispose()
+        bmSource.Dispose()
 
         Return bmThumb
     End Function

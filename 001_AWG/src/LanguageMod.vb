@@ -29,9 +29,11 @@ Module LanguageMod
                 ' write leaves the current culture in place and shows the message box.
                 Thread.CurrentThread.CurrentUICulture = New CultureInfo(LanguagePreferredUICulture)
 
+                the.Dispose()
                 Return True
             End If
 
+            the.Dispose()
             the = Nothing
 
         Catch ex As Exception
@@ -68,6 +70,7 @@ Module LanguageMod
             RegAWGuiLanguageLecture = Registry.CurrentUser
             RegAWGuiLanguageLecture = RegAWGuiLanguageLecture.OpenSubKey("Software\\Pelnozo\\AWG\\UILanguage")
             Valeur = RegAWGuiLanguageLecture.GetValue("UILanguage")
+            RegAWGuiLanguageLecture.Close()
             LanguagePreferredUICulture = Valeur.ToString
 
         Catch
@@ -85,6 +88,7 @@ Module LanguageMod
 
         'Ecriture de la clef de registre
         LanguageRegKey.SetValue("UILanguage", LanguagePreferredUICulture)
+        LanguageRegKey.Close()
     End Sub
 
 End Module

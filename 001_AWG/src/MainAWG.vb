@@ -201,10 +201,10 @@ Module MainAWG
       startInfo.FileName = "winhlp32.exe"
       If sContext <> "" Then
         ' "-n" followed by the context number opens winhlp32 on that topic. An empty context opens
-        ' the help file at its start.
-        startInfo.Arguments = "-n" & sContext & " " & sAideFic
+        ' the help file at its start. The path is quoted so spaces survive.
+        startInfo.Arguments = "-n" & sContext & " """ & sAideFic & """"
       Else
-        startInfo.Arguments = sAideFic
+        startInfo.Arguments = """" & sAideFic & """"
       End If
 
       startInfo.UseShellExecute = True
@@ -1244,7 +1244,7 @@ Module MainAWG
   Friend Function OrdiAllumerDepuis() As String
     ' TickCount is in milliseconds since start-up, so dividing by 1000 gives seconds. The boot
     ' time is derived by subtracting that span from now.
-    Dim tsUptime As TimeSpan = TimeSpan.FromSeconds(Environment.TickCount / 1000)
+    Dim tsUptime As TimeSpan = TimeSpan.FromSeconds((CLng(Environment.TickCount) And &HFFFFFFFFL) / 1000)
     Dim dtDemarrage As Date = DateTime.Now.Subtract(tsUptime)
     ' Day and month names follow the current culture.
     Return "L'ordinateur est démarré depuis " & dtDemarrage.ToString("dddd d MMMM yyyy, HH:mm:ss") & " soit " & TimeStampDureeEnTexte(tsUptime)
@@ -1278,17 +1278,20 @@ Module MainAWG
 
     Dim iNbrEcr As Integer = Screen.AllScreens.GetLength(0)
     ' Eight layouts (0 to 7) are used per screen before moving to the next screen. iNextEcr wraps
-    ' to 0 only when it equals the screen count, so the caller must pass a value within range.
+    ' to 0 once it reaches the screen count, as a saved value does after a screen is unplugged.
     ' Both counters belong to the caller and are advanced here.
     If iNextPos > 7 Then
       iNextPos = 0
       iNextEcr += 1
     End If
-    If iNextEcr = iNbrEcr Then iNextEcr = 0
+    If iNextEcr >= iNbrEcr Then iNextEcr = 0
     Dim r As Rectangle
-    ' Screen 0 always means the primary screen. Other indexes come straight from AllScreens.
+    ' Screen 0 always means the primary screen, and the primary's own index stands for
+    ' AllScreens(0). Other indexes come straight from AllScreens.
     If iNextEcr = 0 Then
       r = Screen.PrimaryScreen.WorkingArea
+    ElseIf Screen.AllScreens(iNextEcr).Primary Then
+      r = Screen.AllScreens(0).WorkingArea
     Else
       r = Screen.AllScreens(iNextEcr).WorkingArea
     End If
@@ -1463,6 +1466,7 @@ Module MainAWG
 
         Registry = Registry.OpenSubKey("Software\\Pelnozo\\AWG\\SendToCreated")
         Dim val1 As Object = Registry.GetValue("SendToCreated")
+        Registry.Close()
 
 
         bFait = val1.ToString()
@@ -1509,6 +1513,7 @@ Module MainAWG
 
           End If
           key2.SetValue("SendToCreated", "1")
+          key2.Close()
 
         Catch ex As Exception
 

@@ -612,6 +612,7 @@ Public Class MainUI
             oEngine = New Engine(ComboBox1.Text, mnuGenererDansSubs.Checked)
         Catch ex As Exception
             MessageBox.Show(ComboBox1.Text & vbNewLine & vbNewLine & ex.Message & vbNewLine & vbNewLine & oLg.GetString("txtNoReady"), "AWG", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            oEngine = Nothing
         End Try
         If IsNothing(oEngine) Then Exit Sub
         Application.DoEvents()
@@ -653,6 +654,7 @@ Public Class MainUI
             oSizer = New Sizer(ComboBox1.Text, mnuGenererDansSubs.Checked)
         Catch ex As Exception
             MessageBox.Show(ComboBox1.Text & vbNewLine & vbNewLine & ex.Message & vbNewLine & vbNewLine & oLg.GetString("txtNoReady"), "AWG", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            oSizer = Nothing
         End Try
         If IsNothing(oSizer) Then Exit Sub
         oSizer.Start()
@@ -794,6 +796,7 @@ Public Class MainUI
             oSizer = New Sizer(ComboBox1.Text, mnuGenererDansSubs.Checked)
         Catch ex As Exception
             MessageBox.Show(ComboBox1.Text & vbNewLine & vbNewLine & ex.Message & vbNewLine & vbNewLine & oLg.GetString("txtNoReady"), "AWG", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            oSizer = Nothing
         End Try
         'Si nothing : annuler ou inutile de continuer
         If IsNothing(oSizer) Then Exit Sub
@@ -843,6 +846,7 @@ Public Class MainUI
             oCleaner = New Cleaner(oDIStart.FullName, bWSubs, bWXMLs, bProcessMax)
         Catch ex As Exception
             MessageBox.Show(ComboBox1.Text & vbNewLine & vbNewLine & ex.Message & vbNewLine & vbNewLine & oLg.GetString("txtNoReady"), "AWG", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            oCleaner = Nothing
         End Try
         If Not IsNothing(oCleaner) Then
             oCleaner.Start()

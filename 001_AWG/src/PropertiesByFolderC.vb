@@ -117,7 +117,7 @@ Imports System.Security.Cryptography
         If m_CurrentXMLFileName = "" Then Exit Sub
         If Not m_DISrc.Exists Then Exit Sub
         If Not m_DISrc.FullName = Application.StartupPath Then
-            If File.Exists(Path.Combine(m_DISrc.FullName, "_awg.xml")) AndAlso Not _Locale Then
+            If bOpenFalseSaveTrue AndAlso File.Exists(Path.Combine(m_DISrc.FullName, "_awg.xml")) AndAlso Not _Locale Then
                 Fi = New FileInfo(Path.Combine(m_DISrc.FullName, "_awg.xml"))
                 Fi.Attributes = Fi.Attributes And Not FileAttributes.Hidden 'Fichier non caché
                 Fi.Attributes = Fi.Attributes And Not FileAttributes.ReadOnly
@@ -401,10 +401,14 @@ Imports System.Security.Cryptography
         Private Shared Function Transform(ByVal Text As String, ByVal CryptoTransform As ICryptoTransform) As String
             Dim stream As New System.IO.MemoryStream
             Dim cryptStream As New CryptoStream(stream, CryptoTransform, CryptoStreamMode.Write)
-            Dim buffer As Byte() = Encoding.Default.GetBytes(Text)
+            ' The cipher bytes live in a string, so the code page must keep every byte: the system's
+            ' one when it is single-byte, as the files written so far used, else Latin-1.
+            Dim oOctets As Encoding = Encoding.Default
+            If Not oOctets.IsSingleByte Then oOctets = Encoding.GetEncoding("iso-8859-1")
+            Dim buffer As Byte() = oOctets.GetBytes(Text)
             cryptStream.Write(buffer, 0, buffer.Length)
             cryptStream.FlushFinalBlock()
-            Return Encoding.Default.GetString(stream.ToArray)
+            Return oOctets.GetString(stream.ToArray)
         End Function
     End Class
     Private Class FontFamilyNameConverter
@@ -887,13 +891,13 @@ Imports System.Security.Cryptography
         If IsNothing(xmlDoc.GetElementsByTagName("_BACKGROUND").Item(0)) Then
             xmlNode = xmlDoc.CreateElement("_BACKGROUND")
             xmlAttr = xmlDoc.CreateAttribute("Value")
-            xmlAttr.Value = New FileInfo(sImgFileName).Name
+            xmlAttr.Value = Path.GetFileName(sImgFileName)
             xmlNode.Attributes.Append(xmlAttr)
         Else
             'Réinitialise le noeud et ses attributes
             xmlNode = xmlDoc.GetElementsByTagName("_BACKGROUND").Item(0)
             xmlAttr1 = xmlDoc.CreateAttribute("Value")
-            xmlAttr1.Value = ""
+            xmlAttr1.Value = Path.GetFileName(sImgFileName)
             xmlNode.Attributes.Append(xmlAttr1)
             xmlNode.InnerText = ""
             xmlNode.InnerXml = ""

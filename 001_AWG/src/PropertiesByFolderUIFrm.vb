@@ -40,6 +40,9 @@ Partial Public Class PropertiesByFolderUIFrm
             tbbInitXml.Visible = Not OnReadOnly
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' The previous folder's properties are dropped, so nothing edits or saves them here.
+            oFolderProperties = Nothing
+            PropertyGrid1.SelectedObject = Nothing
         End Try
     End Sub
 
@@ -152,10 +155,10 @@ Partial Public Class PropertiesByFolderUIFrm
           System.IO.Path.Combine(m_CurrentPath, "_awg.xml") _
         ) Then
             Me.ShowProperties(m_CurrentPath, False)
-            Me.Text = "Propriétés de " & oFolderProperties.Src.Name & " (personnalisées)"
+            Me.Text = "Propriétés de " & New System.IO.DirectoryInfo(m_CurrentPath).Name & " (personnalisées)"
         Else
             Me.ShowProperties(Application.StartupPath, True)
-            Me.Text = "Propriétés de " & oFolderProperties.Src.Name & " (héritées)"
+            Me.Text = "Propriétés de " & New System.IO.DirectoryInfo(m_CurrentPath).Name & " (héritées)"
         End If
     End Sub
 

@@ -47,7 +47,7 @@ Public Class ToolsBoxTemplateUI
 
     ''' <summary>
     ''' Cycles eight layouts on a screen, then moves to the next screen and wraps back to screen 0.
-    ''' Screen 0 always means PrimaryScreen, not AllScreens(0).
+    ''' Screen 0 always means PrimaryScreen, and the primary's own index stands for AllScreens(0).
     ''' </summary>
     Friend Sub NextPos()
         ' Restored to normal first, since bounds set on a maximized or minimized window do not
@@ -60,9 +60,12 @@ Public Class ToolsBoxTemplateUI
             Me.m_NextPosition = 0
             m_NextScreen += 1
         End If
-        If Me.m_NextScreen = iNbScreen Then Me.m_NextScreen = 0
+        ' A saved index past the screens, as after a screen is unplugged, also wraps.
+        If Me.m_NextScreen >= iNbScreen Then Me.m_NextScreen = 0
         If Me.m_NextScreen = 0 Then
             ScreenWS = Screen.PrimaryScreen.WorkingArea
+        ElseIf Screen.AllScreens(Me.m_NextScreen).Primary Then
+            ScreenWS = Screen.AllScreens(0).WorkingArea
         Else
             ScreenWS = Screen.AllScreens(Me.m_NextScreen).WorkingArea
         End If

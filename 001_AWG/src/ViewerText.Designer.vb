@@ -148,6 +148,7 @@ Partial Class ViewerText
         Me.ClientSize = New System.Drawing.Size(528, 322)
         Me.Controls.Add(Me.pnlFd)
         Me.Controls.Add(Me.ToolBar1)
+        Me.KeyPreview = True
         Me.Name = "ViewerText"
         Me.Text = "ViewerText"
         Me.pnlFd.ResumeLayout(False)

@@ -101,6 +101,8 @@ Public Class ViewerText
         Try
             fi = New FileInfo(NomDeFic)
         Catch ex As Exception
+            objTxtBox.Text = "Exception: " & ex.Message
+            Exit Function
         End Try
 
         Try
@@ -147,8 +149,8 @@ Public Class ViewerText
                         ligne = ligne & vbCrLf & New String(" "c, 2)
                     End If
                     ' After 3073 bytes the stream jumps to the last 3072. For a 10000-byte file,
-                    ' bytes 0 to 3072 are shown, then 6928 to 9999.
-                    If filenum > 3072 And Not (FichBinaireSupérieur3k) Then
+                    ' bytes 0 to 3072 are shown, then 6928 to 9999; a shorter file goes on unbroken.
+                    If filenum > 3072 And Not (FichBinaireSupérieur3k) And fs.Position < fs.Length - 3072 Then
                         FichBinaireSupérieur3k = True
                         fs.Position = (fs.Length - 3072)
                         CptLig = 0

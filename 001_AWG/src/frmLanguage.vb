@@ -68,11 +68,10 @@ Partial Public Class Language
         cmbUICulture.DisplayMember = "LangDisplay"
         cmbUICulture.ValueMember = "LangValue"
 
-        ' With no saved choice, the thread is reset to the invariant culture before its name is
-        ' preselected.
+        ' With no saved choice, the system's language is preselected and the thread keeps its
+        ' culture.
         If LanguagePreferredUICulture Is Nothing Then
-            Thread.CurrentThread.CurrentUICulture = New CultureInfo("", False)
-            cmbUICulture.SelectedValue = Thread.CurrentThread.CurrentUICulture.Name
+            cmbUICulture.SelectedValue = CultureInfo.InstalledUICulture.TwoLetterISOLanguageName
         Else
             ' A saved value other than fr, en or es matches no item.
             cmbUICulture.SelectedValue = LanguagePreferredUICulture

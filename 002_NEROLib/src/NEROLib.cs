@@ -7,14 +7,66 @@ namespace NEROLib
 	/// <summary>
 	/// COM binds these members by DispId, not by name, so every DispId and the order of
 	/// declarations must stay in step with the type library. Inheriting INeroDirectoryEntry in
-	/// managed code does not lay out the base members first in this vtable; only the members
-	/// redeclared here are reachable through early binding.
+	/// managed code does not lay out the base members first in this vtable, so they are
+	/// redeclared here first, in the base's order, before the container's own members.
 	/// </summary>
 	[ComImport, Guid("35AE74CE-6BEA-4435-8A0E-458A78618A55"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
 	public interface INeroDirectoryEntryContainer : INeroDirectoryEntry
 	{
+		[DispId(1)]
+		new string Name
+		{
+			[MethodImpl(MethodImplOptions.InternalCall), DispId(1)] [return: MarshalAs(UnmanagedType.BStr)]
+			get;
+		}
+
+		[DispId(2)]
+		new INeroDirectory SubDirectory
+		{
+			[MethodImpl(MethodImplOptions.InternalCall), DispId(2)] [return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall), DispId(3), SpecialName]
+		new NERO_ENTRY_ERROR get_Content([MarshalAs(UnmanagedType.Interface), In, Out] ref NeroFileContent pContent);
+
+		[DispId(4)]
+		new string SourceFilePath
+		{
+			[MethodImpl(MethodImplOptions.InternalCall), DispId(4)] [return: MarshalAs(UnmanagedType.BStr)]
+			get;
+		}
+
 		[MethodImpl(MethodImplOptions.InternalCall), DispId(5)]
-		void Size([In, Out] ref int plHiWordSize, [In, Out] ref int plLoWordSize);
+		new void Size([In, Out] ref int plHiWordSize, [In, Out] ref int plLoWordSize);
+
+		[DispId(6)]
+		new int FilePriority
+		{
+			[MethodImpl(MethodImplOptions.InternalCall), DispId(6)]
+			get;
+		}
+
+		[DispId(7)]
+		new int DirOrder
+		{
+			[MethodImpl(MethodImplOptions.InternalCall), DispId(7)]
+			get;
+		}
+
+		[DispId(8)]
+		new int id
+		{
+			[MethodImpl(MethodImplOptions.InternalCall), DispId(8)]
+			get;
+		}
+
+		[DispId(9)]
+		new int DataStartSec
+		{
+			[MethodImpl(MethodImplOptions.InternalCall), DispId(9)]
+			get;
+		}
 
 		/// <summary>
 		/// The setter's second argument is named p1 while the getter splits the size into a high

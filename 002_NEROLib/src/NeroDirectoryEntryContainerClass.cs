@@ -33,17 +33,17 @@ namespace NEROLib
         virtual public extern void set_Flags([In] bool bEnable, [In] int p1);
 
         /// <summary>
-        /// The getters below are read-only through INeroDirectoryEntry; values are only read from
-        /// the engine, not cached.
+        /// The getters below are read-only, for INeroDirectoryEntry and the container alike; values
+        /// are only read from the engine, not cached.
         /// </summary>
-        extern string NEROLib.INeroDirectoryEntry.Name
+        virtual public extern string Name
         {
             [MethodImpl(MethodImplOptions.InternalCall)]
             [return: MarshalAs(UnmanagedType.BStr)]
             get;
         }
 
-        extern INeroDirectory NEROLib.INeroDirectoryEntry.SubDirectory
+        virtual public extern INeroDirectory SubDirectory
         {
             [MethodImpl(MethodImplOptions.InternalCall)]
             [return: MarshalAs(UnmanagedType.Interface)]
@@ -55,11 +55,11 @@ namespace NEROLib
         /// and the read returns an entry error code.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
-        extern NERO_ENTRY_ERROR NEROLib.INeroDirectoryEntry.get_Content(
+        virtual public extern NERO_ENTRY_ERROR get_Content(
             [In, Out] [MarshalAs(UnmanagedType.Interface)] ref NeroFileContent pContent);
 
 
-        extern string NEROLib.INeroDirectoryEntry.SourceFilePath
+        virtual public extern string SourceFilePath
         {
             [MethodImpl(MethodImplOptions.InternalCall)]
             [return: MarshalAs(UnmanagedType.BStr)]
@@ -72,27 +72,27 @@ namespace NEROLib
             [In, Out] ref int plHiWordSize, [In, Out] ref int plLoWordSize);
 
 
-        extern int NEROLib.INeroDirectoryEntry.FilePriority
+        virtual public extern int FilePriority
         {
             [MethodImpl(MethodImplOptions.InternalCall)]
             get;
         }
 
 
-        extern int NEROLib.INeroDirectoryEntry.DirOrder
+        virtual public extern int DirOrder
         {
             [MethodImpl(MethodImplOptions.InternalCall)]
             get;
         }
 
 
-        extern int NEROLib.INeroDirectoryEntry.id
+        virtual public extern int id
         {
             [MethodImpl(MethodImplOptions.InternalCall)]
             get;
         }
 
-        extern int NEROLib.INeroDirectoryEntry.DataStartSec
+        virtual public extern int DataStartSec
         {
             [MethodImpl(MethodImplOptions.InternalCall)]
             get;
