@@ -96,8 +96,8 @@ Public Class GenerationTests
 
     <Fact>
     Public Sub APasswordAlsoNamesTheFolderWhereTheSystemsTextEncodingIsUtf8()
-        ' The test above in a process whose default text encoding is UTF-8, which keeps no byte
-        ' above 127 on its own.
+        ' APasswordNamesTheFolderAndRemovesThePlainOne in a process whose default text encoding is
+        ' UTF-8, which keeps no byte above 127 on its own.
         Dim oInfo As New ProcessStartInfo("mono", "xunit.console.exe AWG.Tests.dll -method AWG.Tests.GenerationTests.APasswordNamesTheFolderAndRemovesThePlainOne")
         oInfo.WorkingDirectory = Application.StartupPath
         oInfo.UseShellExecute = False
