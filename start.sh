@@ -5,7 +5,7 @@ set -euo pipefail
 here="$(cd "$(dirname "$0")" && pwd)"
 dotnet build "$here/AWG.sln" -nologo -v q
 dotnet build "$here/stubs/NeroEngine/NeroEngine.csproj" -nologo -v q
-out="$here/001_AWG/src/bin/Debug/net48"
+out="$here/AWG/src/bin/Debug/net48"
 cp "$here/stubs/NeroEngine/bin/Debug/net48/Interop.NEROLib.dll" "$out/"
 # Windows' burn area, which BurnViaWindows stages the album in, and the desktop that Windows
 # always has, where EndUI writes its shortcut.
