@@ -5,9 +5,9 @@ namespace NEROLib {
     /// COM class for the audio track collection; DefaultMember "Item" lets late-bound callers index
     /// it directly, for example tracks[i] in Visual Basic.
     /// </summary>
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)(2))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Reflection.DefaultMemberAttribute("Item")]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute((short)(0))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.GuidAttribute("00E1F738-1122-47D4-8B13-5F9229E839FF")]
     [System.Runtime.InteropServices.ComImport()]
     public class NeroAudioTracksClass : INeroAudioTracks, NeroAudioTracks, System.Collections.IEnumerable {
@@ -37,7 +37,7 @@ namespace NEROLib {
         /// IEnumVARIANT into an IEnumerator, so foreach works over the collection.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute((short)(1)), System.Runtime.InteropServices.DispIdAttribute(-4)]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FRestricted), System.Runtime.InteropServices.DispIdAttribute(-4)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         public virtual extern System.Collections.IEnumerator GetEnumerator();
     }

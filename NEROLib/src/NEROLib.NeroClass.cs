@@ -5,8 +5,8 @@ namespace NEROLib {
     /// The engine's coclass. ComSourceInterfaces exposes _INeroEvents as .NET events; the string
     /// lists interface names separated and ended by NUL characters.
     /// </summary>
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)(2))]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute((short)(0))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.GuidAttribute("F3FBC8E5-93A3-11D4-8217-A85459000000")]
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("NEROLib._INeroEvents\0\0")]
     [System.Runtime.InteropServices.ComImport()]
@@ -155,7 +155,7 @@ namespace NEROLib {
     /// COM class that feeds raw data to the engine through Write.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("E22059F9-D6FF-4A11-842A-BA2C16085CE1")]
-    [System.Runtime.InteropServices.ClassInterfaceAttribute((short)(0))]
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     [System.Runtime.InteropServices.ComImport()]
     public class NeroDataInputStreamClass : INeroDataInputStream, NeroDataInputStream {
         
