@@ -50,9 +50,9 @@ Public Class BurnViaNero
 
 	'Fonction de ré-init des engins de calculs ... 
 	Private Sub InitNero()
-		Dim GraveurDuNero1 As NeroDrive
+		Dim GraveurDuNero As NeroDrive
 		Dim AllDrives As Object
-		Dim objTemp As MainAWG.Cfg, sCfg As String, CfgFile As String
+		Dim oCfg As MainAWG.Cfg, sCfg As String, CfgFile As String
 		Dim NeroBinDir As String = "" ' Teste où nero.dll se trouve
 		Dim NeroNresFraExists As String = "" ' Est-ce que le fichier de langue Française existe ?
 
@@ -87,25 +87,25 @@ Public Class BurnViaNero
 		Try
 			' liste des graveurs reconnus par Nero (il faudra filtrer)
 			AllDrives = m_NeroApp.GetDrives(m_NeroMediatype)
-		Catch endfauteoune As Exception
-			MessageBox.Show("Un problème de liaison avec Nero est survenue. Il semble ne pas être installé." & vbCrLf & vbCrLf & "Infos supplémentaires : " & vbCrLf & endfauteoune.Message, "AWG", MessageBoxButtons.OK, MessageBoxIcon.Information)
+		Catch ex As Exception
+			MessageBox.Show("Un problème de liaison avec Nero est survenue. Il semble ne pas être installé." & vbCrLf & vbCrLf & "Infos supplémentaires : " & vbCrLf & ex.Message, "AWG", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			Me.Close()
 			Return
 		End Try
 
 		cbAvailableDevices.Items.Clear()
 		' AllDrives is late-bound, so each item is treated as a NeroDrive when it is read.
-		For Each GraveurDuNero1 In AllDrives
-			cbAvailableDevices.Items.Add(GraveurDuNero1.DeviceName.ToString())
+		For Each GraveurDuNero In AllDrives
+			cbAvailableDevices.Items.Add(GraveurDuNero.DeviceName.ToString())
 		Next
 
 		'Chargement des valeurs de la config enregistrées la fois passée :
 
-		objTemp = New MainAWG.Cfg
+		oCfg = New MainAWG.Cfg
 		' This file and these keys are the ones Graver_Closing writes back.
 		CfgFile = System.IO.Path.Combine(Application.StartupPath, "awg-config.xml")
 
-		sCfg = objTemp.Read("GrvNeroDev", "0", CfgFile)
+		sCfg = oCfg.Read("GrvNeroDev", "0", CfgFile)
 		' The combo must be filled before this index is applied. Setting SelectedIndex raises
 		' SelectedIndexChanged, which looks up m_NeroDrive. A saved index beyond the list throws
 		' here and is swallowed, which leaves no drive selected. A saved "-1" simply clears the
@@ -118,7 +118,7 @@ Public Class BurnViaNero
 		End Try
 
 		' The stored "1" or "0" (see Graver_Closing) converts to True or False.
-		chkAutoRun.Checked = objTemp.Read("GrvNeroAutoRun", "0", CfgFile)
+		chkAutoRun.Checked = oCfg.Read("GrvNeroAutoRun", "0", CfgFile)
 
 		ProgressBar1.Value = 0
 		strMessages = ""
@@ -298,7 +298,7 @@ Public Class BurnViaNero
 	''' drive index and autorun flag are saved. Nothing is saved when closing is cancelled.
 	''' </summary>
 	Private Sub Graver_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-		Dim objTemp As MainAWG.Cfg, CfgFile As String
+		Dim oCfg As MainAWG.Cfg, CfgFile As String
 
 		If btnAbort.Enabled = True Then
 			MessageBox.Show("La fenêtre est occupée. Veuillez annuler le traitement en cours avant de fermer cette fenêtre.", "AWG", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -316,12 +316,12 @@ Public Class BurnViaNero
 			Application.DoEvents()
 		End If
 
-		objTemp = New MainAWG.Cfg
+		oCfg = New MainAWG.Cfg
 		CfgFile = System.IO.Path.Combine(Application.StartupPath, "awg-config.xml")
 
 		'  Ecriture de la config
-		objTemp.Write("GrvNeroDev", cbAvailableDevices.SelectedIndex.ToString(), CfgFile)
-		objTemp.Write("GrvNeroAutoRun", IIf(chkAutoRun.Checked = True, "1", "0"), CfgFile)
+		oCfg.Write("GrvNeroDev", cbAvailableDevices.SelectedIndex.ToString(), CfgFile)
+		oCfg.Write("GrvNeroAutoRun", IIf(chkAutoRun.Checked = True, "1", "0"), CfgFile)
 	End Sub
 
 	Private Sub btnInit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -337,7 +337,7 @@ Public Class BurnViaNero
 			Try
 				MainAWG.ShowExplorerOn(m_NeroDrive.DriveLetter & ":\")
 
-			Catch endemain As Exception
+			Catch ex As Exception
 
 			End Try
 		End If

@@ -28,31 +28,31 @@ Public Class CfgUI
     End Sub
 
     Private Sub cmdSelBg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSelBg.Click
-        Dim FolderDialog3 As New FolderBrowserDialog
+        Dim oFBD As New FolderBrowserDialog
 
-        FolderDialog3.Description = ""
-        FolderDialog3.ShowNewFolderButton = False
+        oFBD.Description = ""
+        oFBD.ShowNewFolderButton = False
         Dim sTmp As String = txtBg.Text
         ' Setting a preset path that is not valid must not stop the dialog from opening, so any
         ' error here is ignored.
         If sTmp <> "" Then
             Try
-                FolderDialog3.SelectedPath = sTmp
+                oFBD.SelectedPath = sTmp
             Catch
             End Try
         End If
 
-        Dim result As DialogResult = FolderDialog3.ShowDialog()
+        Dim result As DialogResult = oFBD.ShowDialog()
 
         If result = DialogResult.OK Then
             ' Si le nom du répertoire est vide alors cancel
-            If FolderDialog3.SelectedPath <> "" Then
-                txtBg.Text = FolderDialog3.SelectedPath
+            If oFBD.SelectedPath <> "" Then
+                txtBg.Text = oFBD.SelectedPath
                 txtBg.SelectionStart = 0
                 txtBg.SelectionLength = txtBg.Text.Length
             End If
         End If
-        FolderDialog3.Dispose()
+        oFBD.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click

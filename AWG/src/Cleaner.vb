@@ -136,13 +136,12 @@ Friend Class Cleaner
             End If
         Next
 
-        Dim m_CfgFile As String = ""
-        ' Despite the variable name this is the generated index page. It is removed even when the
-        ' settings file is kept.
-        m_CfgFile = System.IO.Path.Combine(oDirEncours.FullName, "index.htm")
-        If IO.File.Exists(m_CfgFile) Then
+        Dim sFicIndex As String = ""
+        ' The generated index page is removed even when the settings file is kept.
+        sFicIndex = System.IO.Path.Combine(oDirEncours.FullName, "index.htm")
+        If IO.File.Exists(sFicIndex) Then
             Try
-                IO.File.Delete(m_CfgFile)
+                IO.File.Delete(sFicIndex)
             Catch ex As Exception
             End Try
         End If

@@ -29,7 +29,7 @@ Public Class EndUI
     End Sub
 
     Private Sub btnGraverNero_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGraverNero.Click
-        MainAWG.ShowBurnDialogWithNeroLib1(strDossierSrc, Me)
+        MainAWG.ShowBurnDialogWithNero(strDossierSrc, Me)
     End Sub
 
     Private Sub btnRaccourci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRaccourci.Click

@@ -175,11 +175,11 @@ Friend Class Engine
         GenerateWithSubs = True
     End Function
 
-    Private Sub oGenOne_Aborted() Handles oGenImg.Aborted
+    Private Sub oGenImg_Aborted() Handles oGenImg.Aborted
         RaiseEvent GlobalAborted()
     End Sub
 
-    Private Sub oGenOne_ProgressChange() Handles oGenImg.ProgressChange
+    Private Sub oGenImg_ProgressChange() Handles oGenImg.ProgressChange
         ' One step per GenImg progress event. ProgressMax comes from the caller and is not checked
         ' against this count.
         m_ProgressVal += 1

@@ -19,22 +19,22 @@ Module LanguageMod
     ''' </summary>
     Friend Function LanguageSelect() As Boolean
         Try
-            Dim the As New Language
+            Dim oFrm As New Language
 
-            If the.ShowDialog = Windows.Forms.DialogResult.OK Then
-                LanguagePreferredUICulture = CStr(the.cmbUICulture.SelectedValue)
+            If oFrm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                LanguagePreferredUICulture = CStr(oFrm.cmbUICulture.SelectedValue)
 
                 LanguageEcritureDuPreferredUICulture()
                 ' The choice is saved to the registry before the UI culture changes, so a failed
                 ' write leaves the current culture in place and shows the message box.
                 Thread.CurrentThread.CurrentUICulture = New CultureInfo(LanguagePreferredUICulture)
 
-                the.Dispose()
+                oFrm.Dispose()
                 Return True
             End If
 
-            the.Dispose()
-            the = Nothing
+            oFrm.Dispose()
+            oFrm = Nothing
 
         Catch ex As Exception
             MsgBox("Erreur : " & vbCrLf & ex.Message & vbCrLf & ex.TargetSite.Name, MsgBoxStyle.OkOnly + MsgBoxStyle.Information)

@@ -159,7 +159,7 @@ Module MainAWG
       vbCrLf & vbCrLf & ex.Message, "AWG", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try
   End Sub
-  Friend Sub ShowBurnDialogWithNeroLib1(ByVal sDoss As String, ByVal FrmParent As Form)
+  Friend Sub ShowBurnDialogWithNero(ByVal sDoss As String, ByVal FrmParent As Form)
     Dim FrmBurn As BurnViaNero
     Dim NBurn As System.Object
 

@@ -80,8 +80,7 @@ Partial Public Class PropertiesByFolderUIFrm
         ' template.
         If m_CurrentPath = Application.StartupPath Then Return
         Dim msg As String
-        Const OFFSET As String = "Ceci crée un fichier awg dans ce dossier pour mémoriser ses propriétés (sa personnalisation)."
-        msg = OFFSET
+        msg = "Ceci crée un fichier awg dans ce dossier pour mémoriser ses propriétés (sa personnalisation)."
         If Not MessageBox.Show(msg, _
                                oFolderProperties.Src.Name, _
                                MessageBoxButtons.YesNo, _

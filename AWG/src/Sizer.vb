@@ -2,7 +2,7 @@ Imports System.IO
 Imports AWG.modRessources
 
 ' *****************************************************************************
-'   Classs.Sizer : Calcul de la taille d'un répertoire et de son contenu
+'   Class Sizer : Calcul de la taille d'un répertoire et de son contenu
 ' *****************************************************************************
 ''' <summary>
 ''' Checks that a folder can be written to, then totals its folders and files, optionally
@@ -16,7 +16,7 @@ Friend Class Sizer
 
     Private m_DIStart As DirectoryInfo
     Private m_WithSubs As Boolean
-    Public ContenuAvant1 As SizerResult
+    Public ContenuAvant As SizerResult
 
     Private m_ProgressCanceled As Boolean = False
     Private m_ProgressAtWorking As Boolean = False
@@ -37,9 +37,9 @@ Friend Class Sizer
         ' message.
         Try
             'On teste le droit à l'écriture UNC
-            Dim Stream1 As System.IO.FileStream = New FileStream(System.IO.Path.Combine(m_DIStart.FullName, "_awg.~tmp"), FileMode.Create, FileAccess.Write)
-            If (Stream1.CanWrite = False) Then Throw New Exception("")
-            Stream1.Close()
+            Dim fs As System.IO.FileStream = New FileStream(System.IO.Path.Combine(m_DIStart.FullName, "_awg.~tmp"), FileMode.Create, FileAccess.Write)
+            If (fs.CanWrite = False) Then Throw New Exception("")
+            fs.Close()
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try
@@ -53,7 +53,7 @@ Friend Class Sizer
         Catch ex As Exception
         End Try
 
-        ContenuAvant1 = New SizerResult
+        ContenuAvant = New SizerResult
         m_WithSubs = WSubs
     End Sub
 
@@ -63,9 +63,9 @@ Friend Class Sizer
         Get
             Return (m_DIStart)
         End Get
-        Set(ByVal DI1 As DirectoryInfo)
+        Set(ByVal Value As DirectoryInfo)
             ' Assigning a folder here skips the existence and write checks done in New.
-            m_DIStart = DI1
+            m_DIStart = Value
         End Set
     End Property
 
@@ -88,7 +88,7 @@ Friend Class Sizer
     Friend ReadOnly Property Results() As SizerResult
         Get
             ' This is the live instance that Start resets and fills, not a copy.
-            Results = ContenuAvant1
+            Results = ContenuAvant
         End Get
     End Property
 
@@ -122,16 +122,16 @@ Friend Class Sizer
             If m_ProgressCanceled Then Exit Function
             If (Path.GetFileNameWithoutExtension(d.Name) <> "_awg") Then
                 If ExtensionEstConnu(fi.Extension.ToLower) Then
-                    ContenuAvant1.FilesAWGCount = ContenuAvant1.FilesAWGCount + 1
-                    ContenuAvant1.FilesAWGSize = ContenuAvant1.FilesAWGSize + CDbl(fi.Length)
+                    ContenuAvant.FilesAWGCount = ContenuAvant.FilesAWGCount + 1
+                    ContenuAvant.FilesAWGSize = ContenuAvant.FilesAWGSize + CDbl(fi.Length)
                 End If
             End If
-            ContenuAvant1.FilesCount = ContenuAvant1.FilesCount + 1
-            ContenuAvant1.FilesSize = ContenuAvant1.FilesSize + CDbl(fi.Length)
+            ContenuAvant.FilesCount = ContenuAvant.FilesCount + 1
+            ContenuAvant.FilesSize = ContenuAvant.FilesSize + CDbl(fi.Length)
         Next
         ' Every visited folder counts, the start folder included, so a run without subfolders
         ' gives 1.
-        ContenuAvant1.FoldersCount = ContenuAvant1.FoldersCount + 1
+        ContenuAvant.FoldersCount = ContenuAvant.FoldersCount + 1
     End Function
     ' Ajoute récursivement la taille de ses sous-répertoires.
     Friend Function DirSize2_plusieurs(ByVal d As DirectoryInfo, ByVal bRecursive As Boolean) As Boolean
@@ -157,11 +157,11 @@ Friend Class Sizer
         ' Cleared here, so an Abort made before Start has no effect on the run.
         m_ProgressCanceled = False
         RaiseEvent ProgressStart()
-        ContenuAvant1.FoldersCount = 0
-        ContenuAvant1.FilesAWGCount = 0
-        ContenuAvant1.FilesAWGSize = 0
-        ContenuAvant1.FilesCount = 0
-        ContenuAvant1.FilesSize = 0
+        ContenuAvant.FoldersCount = 0
+        ContenuAvant.FilesAWGCount = 0
+        ContenuAvant.FilesAWGSize = 0
+        ContenuAvant.FilesCount = 0
+        ContenuAvant.FilesSize = 0
         ' If an exception leaves Start here, ProgressAtWorking stays True and ProgressEnd is
         ' not raised.
         DirSize2_plusieurs(m_DIStart, m_WithSubs)

@@ -20,25 +20,25 @@ Public Class ToolsBoxTemplateUI
     Private m_NextPosition As Integer = 0
     Private m_NextScreen As Integer = 0
 
-    Private Sub ViewerUI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim p_Cfg As MainAWG.Cfg = New MainAWG.Cfg
-        Dim default_Config As String = Path.Combine(Application.StartupPath, "awg-config.xml")
-        Me.m_NextPosition = CInt(Val(p_Cfg.Read(Me.Name & "m_NextPosition", "0", default_Config)))
-        Me.m_NextScreen = CInt(Val(p_Cfg.Read(Me.Name & "m_NextScreen", "0", default_Config)))
+    Private Sub ToolsBoxTemplateUI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim oCfg As MainAWG.Cfg = New MainAWG.Cfg
+        Dim sCfgFile As String = Path.Combine(Application.StartupPath, "awg-config.xml")
+        Me.m_NextPosition = CInt(Val(oCfg.Read(Me.Name & "m_NextPosition", "0", sCfgFile)))
+        Me.m_NextScreen = CInt(Val(oCfg.Read(Me.Name & "m_NextScreen", "0", sCfgFile)))
         MainAWG.PositionsDeFenetreRestaurer(Me, "")
     End Sub
 
-    Private Sub ViewerUI_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub ToolsBoxTemplateUI_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         ' Only a normal-state window saves its placement and cycle counters.
         If Me.WindowState <> FormWindowState.Normal Then Exit Sub
-        Dim p_Cfg As MainAWG.Cfg = New MainAWG.Cfg
-        Dim default_Config As String = Path.Combine(Application.StartupPath, "awg-config.xml")
+        Dim oCfg As MainAWG.Cfg = New MainAWG.Cfg
+        Dim sCfgFile As String = Path.Combine(Application.StartupPath, "awg-config.xml")
         MainAWG.PositionsDeFenetreSauver(Me, "")
-        p_Cfg.Write(Me.Name & "m_NextPosition", CStr(Val(Me.m_NextPosition)), default_Config)
-        p_Cfg.Write(Me.Name & "m_NextScreen", CStr(Val(Me.m_NextScreen)), default_Config)
+        oCfg.Write(Me.Name & "m_NextPosition", CStr(Val(Me.m_NextPosition)), sCfgFile)
+        oCfg.Write(Me.Name & "m_NextScreen", CStr(Val(Me.m_NextScreen)), sCfgFile)
     End Sub
 
-    Private Sub ViewerUI_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub ToolsBoxTemplateUI_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case Keys.F12
                 NextPos()
@@ -117,7 +117,7 @@ Public Class ToolsBoxTemplateUI
         Me.m_NextPosition += 1
     End Sub
 
-    Private Sub ViewerUI_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub ToolsBoxTemplateUI_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' Centers only when the form is not yet visible.
         If Me.Visible = True Then Exit Sub
         MyBase.CenterToScreen()

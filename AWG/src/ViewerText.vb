@@ -56,11 +56,11 @@ Public Class ViewerText
     End Sub
 
     Private Sub ViewerText_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim p_Cfg As MainAWG.Cfg = New MainAWG.Cfg
-        Dim default_Config As String = Path.Combine(Application.StartupPath, "awg-config.xml")
+        Dim oCfg As MainAWG.Cfg = New MainAWG.Cfg
+        Dim sCfgFile As String = Path.Combine(Application.StartupPath, "awg-config.xml")
         ' Val yields 0 for a missing or non-numeric entry, so the cycle then starts from 0.
-        Me.m_NextPosition = CInt(Val(p_Cfg.Read(Me.Name & Me._InstanceID & "m_NextPosition", "0", default_Config)))
-        Me.m_NextScreen = CInt(Val(p_Cfg.Read(Me.Name & Me._InstanceID & "m_NextScreen", "0", default_Config)))
+        Me.m_NextPosition = CInt(Val(oCfg.Read(Me.Name & Me._InstanceID & "m_NextPosition", "0", sCfgFile)))
+        Me.m_NextScreen = CInt(Val(oCfg.Read(Me.Name & Me._InstanceID & "m_NextScreen", "0", sCfgFile)))
 
         PositionsDeFenetreRestaurer(Me, Me._InstanceID)
     End Sub
@@ -70,11 +70,11 @@ Public Class ViewerText
         ' A minimized or maximized window saves nothing, keeping the last normal placement for the
         ' next open.
         If Me.WindowState <> FormWindowState.Normal Then Exit Sub
-        Dim p_Cfg As MainAWG.Cfg = New MainAWG.Cfg
-        Dim default_Config As String = Path.Combine(Application.StartupPath, "awg-config.xml")
+        Dim oCfg As MainAWG.Cfg = New MainAWG.Cfg
+        Dim sCfgFile As String = Path.Combine(Application.StartupPath, "awg-config.xml")
         PositionsDeFenetreSauver(Me, Me._InstanceID)
-        p_Cfg.Write(Me.Name & Me._InstanceID & "m_NextPosition", CStr(Me.m_NextPosition), default_Config)
-        p_Cfg.Write(Me.Name & Me._InstanceID & "m_NextScreen", CStr(Me.m_NextScreen), default_Config)
+        oCfg.Write(Me.Name & Me._InstanceID & "m_NextPosition", CStr(Me.m_NextPosition), sCfgFile)
+        oCfg.Write(Me.Name & Me._InstanceID & "m_NextScreen", CStr(Me.m_NextScreen), sCfgFile)
     End Sub
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick

@@ -1,7 +1,7 @@
 Imports SHDocVw
 Imports System.IO
 ''' <summary>
-''' Description résumée de Afficheur.
+''' Description résumée de ViewerUI.
 ''' </summary>
 Public Class ViewerUI
     Public Event PathChange()
@@ -143,7 +143,7 @@ Public Class ViewerUI
 
     End Sub
 
-    Private Sub ViewerUI_Activated1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub ViewerUI_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ViewerUI_ResizeA()
         If Me.Visible = False Then Me.CenterToScreen()
     End Sub
