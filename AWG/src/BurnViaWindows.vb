@@ -86,14 +86,12 @@ Public Class BurnViaWindows
 
         ' Lancement do burning
         Try
-            Dim sDossGraveur As String = sGrveur
-            Dim sArgs As String = ""
             Dim oPSI As New ProcessStartInfo
             oPSI.FileName = "Explorer.exe"
             oPSI.UseShellExecute = True
             ' The quoted drive path makes Explorer open the burner window, where the staged files
             ' wait to be written.
-            oPSI.Arguments = "" & sArgs & """" & sDossGraveur & """"
+            oPSI.Arguments = """" & sGrveur & """"
             oPSI.WindowStyle = ProcessWindowStyle.Normal
             Process.Start(oPSI)
         Catch ex As Exception
@@ -106,13 +104,8 @@ Public Class BurnViaWindows
         ' Any failing step is skipped and the next one still runs.
         On Error Resume Next
 
-        Dim bTrue As Boolean
+        Dim bAvecIndex As Boolean
         Dim sCheminBurning As String = oDossBurning.FullName
-        Dim oCDBDoss As New IO.DirectoryInfo(oDossBurning.FullName)
-        Dim aDoss() As IO.DirectoryInfo
-
-        aDoss = oCDBDoss.GetDirectories
-        bTrue = (aDoss.Length > 1)
 
         Dim oFS_AutoRunInf As New IO.FileStream(IO.Path.Combine(sCheminBurning, "autorun.inf"), IO.FileMode.Create, IO.FileAccess.Write)
         Dim oSW_AutoRunInf As IO.StreamWriter = MainAWG.ToolsDiv.sEnteteStreamWriter(oFS_AutoRunInf)
@@ -131,9 +124,9 @@ Public Class BurnViaWindows
         oFS_AutoRunBat.Close()
 
         ' The index page is written only for a non-empty drive path.
-        bTrue = (sGrveur <> "")
+        bAvecIndex = (sGrveur <> "")
 
-        If bTrue Then
+        If bAvecIndex Then
 
             Dim oFS_Idx As New IO.FileStream(IO.Path.Combine(sCheminBurning, "index.htm"), IO.FileMode.Create, IO.FileAccess.Write)
             Dim oSW_Idx As IO.StreamWriter = MainAWG.ToolsDiv.sEnteteStreamWriter(oFS_Idx)

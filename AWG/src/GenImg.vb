@@ -61,12 +61,12 @@ Friend Class GenImg
             ' When the parent's properties propagate, the same object is reused, not copied.
             ' Clearing WelcomePage and Password here therefore also clears them for the caller, so
             ' a subfolder never inherits a password or a welcome page.
-            If Not CType(oPropPropaged, PropertiesByFolderC).Propagate Then
+            If Not oPropPropaged.Propagate Then
                 m_PropFCurr = New PropertiesByFolderC(
                     oDossAGenerer.FullName, False, False)
                 oPropPropaged = m_PropFCurr
             Else
-                m_PropFCurr = CType(oPropPropaged, PropertiesByFolderC)
+                m_PropFCurr = oPropPropaged
                 m_PropFCurr.WelcomePage = False
                 m_PropFCurr.Password = ""
             End If
@@ -262,7 +262,6 @@ Friend Class GenImg
         Dim oDFold As DirectoryInfo
         Dim iIdx As Integer
         Dim bHasInterestingXML As Boolean
-        Dim bIsPortraitPrev As Boolean
         Dim bIsPortrait As Boolean
         Dim oImg As Bitmap
         Dim oImgThumb As Bitmap
@@ -282,7 +281,6 @@ Friend Class GenImg
         FilePath = Path.Combine(m_DI_awg.FullName, "_dir.xml")
         bHasInterestingXML = False
         If File.Exists(FilePath) Then
-            Dim xmlrd As New XmlTextReader(FilePath)
             xmlDoc = New XmlDocument()
             xmlDoc.Load(FilePath)
         End If
@@ -392,8 +390,7 @@ Friend Class GenImg
                     Try
                         oImg = CType(Bitmap.FromFile(oFI.FullName), Bitmap)
                         bIsPortrait = (oImg.Size.Height > oImg.Size.Width)
-                        bIsPortraitPrev = (oImg.Size.Height > oImg.Size.Width)
-                        TailleImg = CType(IIf(bIsPortraitPrev, oImg.Size.Height, oImg.Size.Width), Long)
+                        TailleImg = CType(IIf(bIsPortrait, oImg.Size.Height, oImg.Size.Width), Long)
                         bCreateThumbSmall = (TailleImg > CDbl(m_PropFCurr.ThumbsSmallSize))
                         bCreateThumbLarge = (TailleImg > CDbl(m_PropFCurr.ThumbsSize))
                         .WriteAttributeString("MinS", CType(IIf(bCreateThumbSmall, "1", "0"), String))

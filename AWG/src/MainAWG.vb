@@ -75,11 +75,10 @@ Module MainAWG
         If MessageBox.Show(ex.Message & vbCrLf & vbCrLf & "Coller l'erreur dans le bloc notes pour l'envoyer par email à l'auteur ?", "Erreur", _
           MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = _
           DialogResult.Yes Then
-          Dim tempvar As Integer
           ' Notepad is started maximized and focused. The full exception text is then put on the
           ' clipboard, kept after exit, and Shift+Insert pastes it into whichever window has focus
           ' when the keys are sent.
-          tempvar = Shell("notepad.exe", AppWinStyle.MaximizedFocus)
+          Shell("notepad.exe", AppWinStyle.MaximizedFocus)
           Clipboard.SetDataObject(ex.ToString, True)
           System.Windows.Forms.SendKeys.SendWait("+{INSERT}")
         End If
@@ -95,17 +94,13 @@ Module MainAWG
   Friend Sub ShowExplorerOn(ByVal sPath As String)
 
     Try
-      Dim sPathToShow As String = sPath
-      Dim sParenteAselect As String = ""
-
-
       Dim startInfo As New System.Diagnostics.ProcessStartInfo
       startInfo.FileName = "Explorer.exe"
       startInfo.UseShellExecute = True
 
 
       ' "/e," opens Explorer with the folder tree. The path is quoted so spaces survive.
-      startInfo.Arguments = "/e, " & sParenteAselect & """" & sPathToShow & """"
+      startInfo.Arguments = "/e, """ & sPath & """"
       startInfo.WindowStyle = ProcessWindowStyle.Normal
       System.Diagnostics.Process.Start(startInfo)
 
@@ -1267,10 +1262,10 @@ Module MainAWG
     Dim sCfgFile As String = IO.Path.Combine(Application.StartupPath, "awg-config.xml")
     ' Keys are the form name, then the instance ID, then the field, e.g. "MainUI2Top". Each Write
     ' reopens and saves the file, so this costs four full saves.
-    oCfg.Write(oFen.Name & sInstanceID & "Top", CStr(Val(oFen.Top)), sCfgFile)
-    oCfg.Write(oFen.Name & sInstanceID & "Left", CStr(Val(oFen.Left)), sCfgFile)
-    oCfg.Write(oFen.Name & sInstanceID & "Width", CStr(Val(oFen.Width)), sCfgFile)
-    oCfg.Write(oFen.Name & sInstanceID & "Height", CStr(Val(oFen.Height)), sCfgFile)
+    oCfg.Write(oFen.Name & sInstanceID & "Top", CStr(oFen.Top), sCfgFile)
+    oCfg.Write(oFen.Name & sInstanceID & "Left", CStr(oFen.Left), sCfgFile)
+    oCfg.Write(oFen.Name & sInstanceID & "Width", CStr(oFen.Width), sCfgFile)
+    oCfg.Write(oFen.Name & sInstanceID & "Height", CStr(oFen.Height), sCfgFile)
   End Sub
   Friend Sub PositionsDeFenetrePlacer(ByVal oFen As Form, ByRef iNextPos As Integer, ByRef iNextEcr As Integer)
     ' https://msdn.microsoft.com/en-us/library/vstudio/system.windows.forms.screen.workingarea%28v=vs.90%29.aspx

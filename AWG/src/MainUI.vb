@@ -444,7 +444,7 @@ Public Class MainUI
 
 #Region "UI : Resize, Barre outils, ..."
     Private Sub MainUI_ResizeA()
-        Dim iLM As Object = 5 'Largeur marge
+        Dim iLM As Integer = 5 'Largeur marge
         ' Skipped when minimized, because ClientSize is then zero and the widths would go
         ' negative.
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
@@ -1009,7 +1009,6 @@ Public Class MainUI
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         Try
-            Dim ps As New ProcessStartInfo
             Process.Start(Application.StartupPath & "\support.url")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)

@@ -143,7 +143,7 @@ Imports System.Security.Cryptography
                 Dim sMDPExistant As String = .Read("_Password", "", CurrentCfg)
                 If Not sMDPExistant = "" Then
                     If Not MotDePasse(sMDPExistant, False) = _Password Then
-                        Di = New DirectoryInfo(Path.Combine(Fi.Directory.FullName.ToString, "_awg." & MotDePasse(sMDPExistant, False)))
+                        Di = New DirectoryInfo(Path.Combine(Fi.Directory.FullName, "_awg." & MotDePasse(sMDPExistant, False)))
                         'Si un mot de passe était déjà défini, le stockage de fichier cache vers le mot de passe existant doit être effacé car on stocke maintenant vers le futur mot de passe
                         If Di.Exists Then Di.Delete(True)
                     End If
@@ -171,8 +171,8 @@ Imports System.Security.Cryptography
                 .Write("_DiaporamaDelay", _DiaporamaDelay, CurrentCfg)
                 .Write("_Style", _Style, CurrentCfg)
                 .Write("_BACKGROUND", _BACKGROUND, CurrentCfg)
-                .Write("_COLOR", ColorTranslator.ToHtml(_COLOR).ToString, CurrentCfg)
-                .Write("_BACKGROUND_COLOR", ColorTranslator.ToHtml(_BACKGROUND_COLOR).ToString, CurrentCfg)
+                .Write("_COLOR", ColorTranslator.ToHtml(_COLOR), CurrentCfg)
+                .Write("_BACKGROUND_COLOR", ColorTranslator.ToHtml(_BACKGROUND_COLOR), CurrentCfg)
                 .Write("_FONT_FAMILY", _FONT_FAMILY, CurrentCfg)
                 .Write("_FONT_SIZE", _FONT_SIZE, CurrentCfg)
                 .Write("_Transition", CType(IIf(_Transition, "1", "0"), String), CurrentCfg)
@@ -195,26 +195,26 @@ Imports System.Security.Cryptography
                     _Password = ""
                 End If
                 _Diaporama = CType(.Read("_Diaporama", CType(IIf(d_Diaporama, "1", "0"), String), CurrentCfg), Boolean)
-                _DiaporamaDelay = CType(.Read("_DiaporamaDelay", PropertiesByFolderC.d_DiaporamaDelay, CurrentCfg), String)
+                _DiaporamaDelay = .Read("_DiaporamaDelay", PropertiesByFolderC.d_DiaporamaDelay, CurrentCfg)
 
-                _PrintTxt = CType(.Read("_PrintTxt", "", CurrentCfg), String)
-                _Free1Txt = CType(.Read("_Free1Txt", "", CurrentCfg), String)
-                _Free2Txt = CType(.Read("_Free2Txt", "", CurrentCfg), String)
-                _FooterTxt = CType(.Read("_FooterTxt", "", CurrentCfg), String)
-                _FooterUrl = CType(.Read("_FooterUrl", "", CurrentCfg), String)
-                _FooterTrg = CType(.Read("_FooterTrg", "", CurrentCfg), String)
-                _Style = CType(.Read("_Style", "", CurrentCfg), String)
-                _BACKGROUND = CType(.Read("_BACKGROUND", "", CurrentCfg), String)
-                _BACKGROUND_COLOR = ColorTranslator.FromHtml(CType(.Read("_BACKGROUND_COLOR", "Black", CurrentCfg), String))
-                _COLOR = ColorTranslator.FromHtml(CType(.Read("_COLOR", PropertiesByFolderC.d_COLOR, CurrentCfg), String))
-                _FONT_FAMILY = CType(.Read("_FONT_FAMILY", PropertiesByFolderC.d_FONT_FAMILY, CurrentCfg), String)
-                _FONT_SIZE = CType(.Read("_FONT_SIZE", PropertiesByFolderC.d_FONT_SIZE, CurrentCfg), String)
+                _PrintTxt = .Read("_PrintTxt", "", CurrentCfg)
+                _Free1Txt = .Read("_Free1Txt", "", CurrentCfg)
+                _Free2Txt = .Read("_Free2Txt", "", CurrentCfg)
+                _FooterTxt = .Read("_FooterTxt", "", CurrentCfg)
+                _FooterUrl = .Read("_FooterUrl", "", CurrentCfg)
+                _FooterTrg = .Read("_FooterTrg", "", CurrentCfg)
+                _Style = .Read("_Style", "", CurrentCfg)
+                _BACKGROUND = .Read("_BACKGROUND", "", CurrentCfg)
+                _BACKGROUND_COLOR = ColorTranslator.FromHtml(.Read("_BACKGROUND_COLOR", "Black", CurrentCfg))
+                _COLOR = ColorTranslator.FromHtml(.Read("_COLOR", PropertiesByFolderC.d_COLOR, CurrentCfg))
+                _FONT_FAMILY = .Read("_FONT_FAMILY", PropertiesByFolderC.d_FONT_FAMILY, CurrentCfg)
+                _FONT_SIZE = .Read("_FONT_SIZE", PropertiesByFolderC.d_FONT_SIZE, CurrentCfg)
                 _Transition = CType(.Read("_Transition", CType(True, String), CurrentCfg), Boolean)
                 _ThumbsEffect = CType(.Read("_ThumbsEffect", CType(True, String), CurrentCfg), Boolean)
-                _ThumbsMaxCols = CType(.Read("_ThumbsMaxCols", PropertiesByFolderC.d_ThumbsMaxCols, CurrentCfg), String)
-                _ThumbsSize = CType(.Read("_ThumbsSize", PropertiesByFolderC.d_ThumbsSize, CurrentCfg), String)
-                _ThumbsSmallSize = CType(.Read("_ThumbsSmallSize", PropertiesByFolderC.d_ThumbsSmallSize, CurrentCfg), String)
-                _HR_css = CType(.Read("_HR_css", "", CurrentCfg), String)
+                _ThumbsMaxCols = .Read("_ThumbsMaxCols", PropertiesByFolderC.d_ThumbsMaxCols, CurrentCfg)
+                _ThumbsSize = .Read("_ThumbsSize", PropertiesByFolderC.d_ThumbsSize, CurrentCfg)
+                _ThumbsSmallSize = .Read("_ThumbsSmallSize", PropertiesByFolderC.d_ThumbsSmallSize, CurrentCfg)
+                _HR_css = .Read("_HR_css", "", CurrentCfg)
                 RaiseEvent eventPropertyChange()
             End If
         End With
@@ -322,18 +322,16 @@ Imports System.Security.Cryptography
 
 
     Private Function MotDePasse(ByVal sEntree As String, ByVal bCrypte1Décrypte0 As Boolean) As String
-        Dim objenc As New Encryptor, aByte() As Byte, aByte64() As Byte
+        Dim aByte() As Byte, aByte64() As Byte
         Dim uniEnc As New System.Text.UTF8Encoding
 
         If sEntree = "" Then Return ""
         If bCrypte1Décrypte0 Then
             aByte = uniEnc.GetBytes(Encryptor.Encrypt(sEntree))
-            Dim sResultat As String = Convert.ToBase64String(aByte)
-            Return sResultat
+            Return Convert.ToBase64String(aByte)
         Else
             aByte64 = Convert.FromBase64String(sEntree)
-            Dim sResultat As String = New String(uniEnc.GetChars(aByte64))
-            Return Encryptor.Decrypt(sResultat)
+            Return Encryptor.Decrypt(New String(uniEnc.GetChars(aByte64)))
         End If
     End Function
 
@@ -878,11 +876,10 @@ Imports System.Security.Cryptography
         Dim Fi As New FileInfo(sImgFileName)
         If Not Fi.Exists Then Return ""
         Dim fs As New FileStream(sImgFileName, FileMode.Open)
-        Dim aBuffer(Convert.ToInt32(fs.Length) - 1) As Byte, im As String
+        Dim aBuffer(Convert.ToInt32(fs.Length) - 1) As Byte
         fs.Read(aBuffer, 0, aBuffer.Length)
         fs.Close()
-        im = Convert.ToBase64String(aBuffer)
-        Return im
+        Return Convert.ToBase64String(aBuffer)
     End Function
     Private Sub m_BACKGROUND_SauverEnFichier(ByVal sImgFileName As String)
         Dim xmlDoc As New Xml.XmlDocument, xmlNode As Xml.XmlNode
@@ -906,7 +903,7 @@ Imports System.Security.Cryptography
 
         xmlNode.AppendChild(xmlDoc.CreateTextNode(m_BGBinEnTexte))
         xmlDoc.DocumentElement.AppendChild(xmlNode)
-        Dim sFile As Object = Path.Combine(m_DISrc.FullName, "_awg-bin.xml")
+        Dim sFile As String = Path.Combine(m_DISrc.FullName, "_awg-bin.xml")
 
         Try
             xmlDoc.Save(sFile)

@@ -51,7 +51,7 @@ Partial Public Class PropertiesByFolderUIFrm
     End Sub
 
     Private Sub ResizeCtrls()
-        Dim Marge As Object = 3
+        Dim Marge As Integer = 3
         PropertyGrid1.Top = ToolBar1.Top + ToolBar1.Height
         PropertyGrid1.Left = Marge
         PropertyGrid1.Width = Me.ClientSize.Width - (Marge * 2)

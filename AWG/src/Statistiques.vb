@@ -95,8 +95,7 @@ Class Statistiques
         Dim oTS As TimeSpan
         ' Measures the time up to this call. For example, a start at 10:00:00 and a call at
         ' 10:02:30 give 2 min 30 s, so calling this before the build ends reports less time.
-        Dim oTSdégôt As TimeSpan = Now.Subtract(oDtDémarrage)
-        oTS = New TimeSpan(oTSdégôt.Ticks)
+        oTS = Now.Subtract(oDtDémarrage)
         sBuf &= "Terminé en : " & TimeStampDureeEnTexte(oTS) & "<br>" & vbCrLf
 
         sBuf &= "</p>" & vbCrLf

@@ -34,8 +34,8 @@ Public Class ToolsBoxTemplateUI
         Dim oCfg As MainAWG.Cfg = New MainAWG.Cfg
         Dim sCfgFile As String = Path.Combine(Application.StartupPath, "awg-config.xml")
         MainAWG.PositionsDeFenetreSauver(Me, "")
-        oCfg.Write(Me.Name & "m_NextPosition", CStr(Val(Me.m_NextPosition)), sCfgFile)
-        oCfg.Write(Me.Name & "m_NextScreen", CStr(Val(Me.m_NextScreen)), sCfgFile)
+        oCfg.Write(Me.Name & "m_NextPosition", CStr(Me.m_NextPosition), sCfgFile)
+        oCfg.Write(Me.Name & "m_NextScreen", CStr(Me.m_NextScreen), sCfgFile)
     End Sub
 
     Private Sub ToolsBoxTemplateUI_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -95,7 +95,6 @@ Public Class ViewerText
         Dim r As System.IO.StreamReader
         Dim fi As FileInfo
         Dim fs As FileStream
-        Dim buf As String = New String(" "c, 64)
         If NomDeFic = "" Then Exit Function
         Dim Estokay As Boolean = False
         Try
@@ -123,7 +122,6 @@ Public Class ViewerText
         objTxtBox.ReadOnly = False
 
         If Not Estokay Then
-            Dim BinDatLu As Byte() = New Byte(1) {}
             Dim FichBinaireSupérieur3k As Boolean = False
             Try
                 ligne += vbCrLf & New String(" "c, 2) & "Fichier à contenu binaire ... " & vbCrLf & vbCrLf & New String(" "c, 2)

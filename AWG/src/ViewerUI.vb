@@ -49,8 +49,8 @@ Public Class ViewerUI
         Dim oCfg As New MainAWG.Cfg
         Dim sFile As String = Path.Combine(Application.StartupPath, "awg-config.xml")
         MainAWG.PositionsDeFenetreSauver(Me, "")
-        oCfg.Write(Me.Name & "m_NextPosition", Val(m_NextPosition), sFile)
-        oCfg.Write(Me.Name & "m_NextScreen", Val(m_NextScreen), sFile)
+        oCfg.Write(Me.Name & "m_NextPosition", CStr(m_NextPosition), sFile)
+        oCfg.Write(Me.Name & "m_NextScreen", CStr(m_NextScreen), sFile)
     End Sub
 
     Private Sub ViewerUI_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
