@@ -285,10 +285,10 @@ Public Class BurnViaNero
 
 	Private Sub Graver_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		' The four additions give 6538. The value must be set before InitNero, which uses it.
-		m_NeroMediatype = 257
-		m_NeroMediatype += 129
-		m_NeroMediatype += 2052
-		m_NeroMediatype += 4100
+		m_NeroMediatype = NEROLib.NERO_MEDIA_TYPE.NERO_MEDIA_CDR
+		m_NeroMediatype += NEROLib.NERO_MEDIA_TYPE.NERO_MEDIA_CDRW
+		m_NeroMediatype += NEROLib.NERO_MEDIA_TYPE.NERO_MEDIA_DVD_M_R
+		m_NeroMediatype += NEROLib.NERO_MEDIA_TYPE.NERO_MEDIA_DVD_M_RW
 		InitNero()
 	End Sub
 
@@ -401,7 +401,7 @@ Public Class BurnViaNero
 			' Gravage effectif :
 			m_NeroDrive.BurnIsoAudioCD("AWG - Pelnozo.example", "AWG - " & _DISrc.Name, _
 			                           False, IsoTrack, Nothing, Nothing, _
-			                           CType(5, NEROLib.NERO_BURN_FLAGS), 4, CType(1, NEROLib.NERO_MEDIA_TYPE))
+			                           CType(5, NEROLib.NERO_BURN_FLAGS), 4, NEROLib.NERO_MEDIA_TYPE.NERO_MEDIA_CD)
 
 		Catch err As Exception
 			MessageBox.Show(err.Message)
@@ -558,18 +558,17 @@ Public Class BurnViaNero
 	End Sub
 
 	Private Sub m_NeroDrive_OnMajorPhase(ByRef phase As NEROLib.NERO_MAJOR_PHASE) Handles m_NeroDrive.OnMajorPhase
-		' The phase codes are matched by their numeric values.
 		Select Case phase
 
-			Case CType(100, NEROLib.NERO_MAJOR_PHASE)
+			Case NEROLib.NERO_MAJOR_PHASE.NERO_PHASE_FORMATTING_SUCCESSFUL
 				lb_NeroDriveStatus.Text = "L'effacement est terminé avec succés."
 				lb_NeroAppStatus.Text = ""
 
-			Case CType(101, NEROLib.NERO_MAJOR_PHASE)
+			Case NEROLib.NERO_MAJOR_PHASE.NERO_PHASE_FORMATTING_FAILED
 				lb_NeroDriveStatus.Text = "L'effacement à échoué."
 				lb_NeroAppStatus.Text = ""
 
-			Case CType(37, NEROLib.NERO_MAJOR_PHASE)
+			Case NEROLib.NERO_MAJOR_PHASE.NERO_PHASE_DONE_WRITE
 				lb_NeroDriveStatus.Text = "Ecriture terminée"
 				' Only the view is cleared. strMessages keeps its text, and the next appended line
 				' shows it all again.
@@ -615,7 +614,7 @@ Public Class BurnViaNero
 		edtMessages.Text = strMessages
 		lb_NeroAppStatus.Text = "Le CD-RW n'est pas vide !"
 		' The answer goes back to Nero through this ByRef argument.
-		Response = CType(0, NEROLib.NERO_RESPONSE)
+		Response = NEROLib.NERO_RESPONSE.NERO_RETURN_EXIT
 	End Sub
 
 

@@ -86,13 +86,13 @@ Imports System.Security.Cryptography
         _Diaporama = True
         _DiaporamaDelay = d_DiaporamaDelay
         _BACKGROUND = ""
-        _BACKGROUND_COLOR = ColorTranslator.FromHtml("Black")
+        _BACKGROUND_COLOR = ColorTranslator.FromHtml(PropertiesByFolderC.d_BACKGROUND_COLOR)
         _COLOR = ColorTranslator.FromHtml(PropertiesByFolderC.d_COLOR)
         _FONT_FAMILY = PropertiesByFolderC.d_FONT_FAMILY
         _FONT_SIZE = PropertiesByFolderC.d_FONT_SIZE
         _Transition = True
         _ThumbsEffect = True
-        _ThumbsMaxCols = "4"
+        _ThumbsMaxCols = PropertiesByFolderC.d_ThumbsMaxCols
         _ThumbsSize = PropertiesByFolderC.d_ThumbsSize
         _ThumbsSmallSize = PropertiesByFolderC.d_ThumbsSmallSize
         _HR_css = ""
@@ -205,7 +205,7 @@ Imports System.Security.Cryptography
                 _FooterTrg = .Read("_FooterTrg", "", CurrentCfg)
                 _Style = .Read("_Style", "", CurrentCfg)
                 _BACKGROUND = .Read("_BACKGROUND", "", CurrentCfg)
-                _BACKGROUND_COLOR = ColorTranslator.FromHtml(.Read("_BACKGROUND_COLOR", "Black", CurrentCfg))
+                _BACKGROUND_COLOR = ColorTranslator.FromHtml(.Read("_BACKGROUND_COLOR", PropertiesByFolderC.d_BACKGROUND_COLOR, CurrentCfg))
                 _COLOR = ColorTranslator.FromHtml(.Read("_COLOR", PropertiesByFolderC.d_COLOR, CurrentCfg))
                 _FONT_FAMILY = .Read("_FONT_FAMILY", PropertiesByFolderC.d_FONT_FAMILY, CurrentCfg)
                 _FONT_SIZE = .Read("_FONT_SIZE", PropertiesByFolderC.d_FONT_SIZE, CurrentCfg)
