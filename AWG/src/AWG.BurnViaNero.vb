@@ -96,7 +96,7 @@ Public Class BurnViaNero
 		cbAvailableDevices.Items.Clear()
 		' AllDrives is late-bound, so each item is treated as a NeroDrive when it is read.
 		For Each GraveurDuNero In AllDrives
-			cbAvailableDevices.Items.Add(GraveurDuNero.DeviceName.ToString())
+			cbAvailableDevices.Items.Add(GraveurDuNero.DeviceName)
 		Next
 
 		'Chargement des valeurs de la config enregistrées la fois passée :

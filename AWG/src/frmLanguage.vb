@@ -56,10 +56,10 @@ Partial Public Class Language
 
         Dim supportedCultureObjects As New ArrayList()
 
-        For Each cultureName As Object In supportedCultures
+        For Each cultureName As String In supportedCultures
             ' Each entry must be a culture name CultureInfo accepts, or the constructor throws and
             ' the form cannot open.
-            Dim cultureInfo As New CultureInfo(cultureName.ToString())
+            Dim cultureInfo As New CultureInfo(cultureName)
             supportedCultureObjects.Add(New LanguageDropdown(cultureInfo.NativeName, cultureInfo.Name))
         Next
 
