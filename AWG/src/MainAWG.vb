@@ -1451,20 +1451,20 @@ Module MainAWG
     Friend Shared Sub SendToMaker()
       Dim bFait As Boolean
       Try
-        Dim Registry As Microsoft.Win32.RegistryKey
+        Dim RegSendTo As Microsoft.Win32.RegistryKey
 
         'Software\\Microsoft\\Windows\\CurrentVersion\\Uninstall\\AWG
         'http://www.developpez.net/forums/d1575561/dotnet/langages/vb-net/modification-base-registre-permissions-defaut-compte-droits-faibles/
         'http://www.developpez.net/forums/d978696/dotnet/langages/vb-net/vb-2005-vs2005/registre/
 
-        Registry = Microsoft.Win32.Registry.CurrentUser
+        RegSendTo = Microsoft.Win32.Registry.CurrentUser
 
-        Registry = Registry.OpenSubKey("Software\\Pelnozo\\AWG\\SendToCreated")
-        Dim val1 As Object = Registry.GetValue("SendToCreated")
-        Registry.Close()
+        RegSendTo = RegSendTo.OpenSubKey("Software\\Pelnozo\\AWG\\SendToCreated")
+        Dim Valeur As Object = RegSendTo.GetValue("SendToCreated")
+        RegSendTo.Close()
 
 
-        bFait = val1.ToString()
+        bFait = Valeur.ToString()
 
 
       Catch
